@@ -32,6 +32,7 @@ using NPOI.HSSF.UserModel;
 using NPOI.HPSF;
 using NPOI.SS.UserModel;
 using System.IO;
+using NPOI;
 
 namespace NTSApp
 {

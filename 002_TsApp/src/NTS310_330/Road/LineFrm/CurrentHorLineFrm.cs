@@ -6,10 +6,7 @@ using System.Drawing;
 using System.Threading;
 using System.Windows.Forms;
 using Microsoft.VisualBasic.PowerPacks;
-using NTS310_330.Road.TabInfo;
-using NTS310_330.Road.UserControlr;
 using PelroVia.Assist;
-using PelroVia.EquipmentE83;
 using PelroVia.Utils;
 
 namespace NTS310_330.Road.LineFrm

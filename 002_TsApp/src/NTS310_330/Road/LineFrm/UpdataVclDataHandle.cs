@@ -1,4 +1,3 @@
-using RDOTL;
 namespace NTS310_330.Road.LineFrm
 {
     /// <summary>

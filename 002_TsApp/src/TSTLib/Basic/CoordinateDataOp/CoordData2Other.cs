@@ -1,0 +1,65 @@
+using System.Collections.Generic;
+using System.Globalization;
+using System.Text;
+using PelroVia.Utils;
+using TSTLib.Basic.CoordinateDataOp.Conversion;
+
+namespace TSTLib.Basic.CoordinateData.Conversion2Other
+{
+    /// <summary>
+    /// Writes a CASS point file (.dat): one "PointName,Code,E,N,Z" line per point.
+    /// </summary>
+    public class CoordData2CASS
+    {
+        public void Conver2CASS(string format, List<string> lines)
+        {
+            Write(format, lines, CommonUtil.SaveFileDlg("*.dat|*.dat"));
+        }
+
+        /// <summary>
+        /// Nothing is written for a null fileName (a cancelled dialog).
+        /// </summary>
+        public void Write(string format, List<string> lines, string fileName)
+        {
+            List<CoordVO> coords = CoordConverHandle.ConverStrings2List(format, lines);
+            List<string> rows = CoordConverHandle.ConverList2Strings("PointName,Code,E,N,Z", coords);
+            FileUtil.Write2NewFile(string.Join("\r\n", rows.ToArray()) + "\r\n", fileName);
+        }
+    }
+
+    /// <summary>
+    /// Writes an ASCII DXF: for each point a POINT at E,N,Z and its name as TEXT beside it.
+    /// </summary>
+    public class CoordData2DXF
+    {
+        public void Conver2DXF(string format, List<string> lines)
+        {
+            Write(format, lines, CommonUtil.SaveFileDlg("*.dxf|*.dxf"));
+        }
+
+        /// <summary>
+        /// Nothing is written for a null fileName (a cancelled dialog).
+        /// </summary>
+        public void Write(string format, List<string> lines, string fileName)
+        {
+            List<CoordVO> coords = CoordConverHandle.ConverStrings2List(format, lines);
+            StringBuilder dxf = new StringBuilder("0\r\nSECTION\r\n2\r\nENTITIES\r\n");
+            foreach (CoordVO c in coords)
+            {
+                string e = Number(c.E), n = Number(c.N), z = Number(c.Z);
+                dxf.Append("0\r\nPOINT\r\n8\r\n0\r\n10\r\n" + e + "\r\n20\r\n" + n + "\r\n30\r\n" + z + "\r\n");
+                dxf.Append("0\r\nTEXT\r\n8\r\n0\r\n10\r\n" + e + "\r\n20\r\n" + n + "\r\n30\r\n" + z + "\r\n40\r\n1.0\r\n1\r\n" + c.PointName + "\r\n");
+            }
+            dxf.Append("0\r\nENDSEC\r\n0\r\nEOF\r\n");
+            FileUtil.Write2NewFile(dxf.ToString(), fileName);
+        }
+
+        /// <summary>
+        /// DXF numbers always use a decimal point.
+        /// </summary>
+        private static string Number(string value)
+        {
+            return double.Parse(value).ToString(CultureInfo.InvariantCulture);
+        }
+    }
+}
