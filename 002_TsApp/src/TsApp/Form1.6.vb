@@ -225,7 +225,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Alram()
         Dim pointDict As New Dictionary(Of String, PointF)
-        ' Points go in sorted by name. TryAdd keeps the first point of a duplicated name and drops
+        ' Points go in sorted by name. Only the first point of a duplicated name and drops
         ' the rest.
         For Each mp In polygon1List.OrderBy(Function(i) i.name)
             Dim ptName = mp.name
@@ -234,7 +234,7 @@ Partial Public Class Form1
             Dim x As Single = CSng(mp.X1)
             Dim y As Single = CSng(mp.Y1)
             Dim pt As New PointF(x, y) ' XとZもしくはY?
-            pointDict.TryAdd(ptName, pt)
+            If Not pointDict.ContainsKey(ptName) Then pointDict.Add(ptName, pt)
         Next
 
         Dim idx As Integer = CInt(Lbl_idx.Text)

@@ -84,7 +84,7 @@ Partial Public Class Form1
             ' FromArgb with three components gives alpha 255 and an unnamed color, so Name is
             ' eight lowercase hex digits starting with "ff". Skipping two keeps RRGGBB: 255,128,0
             ' gives "ffff8000" and writes "#ff8000".
-            swA.Write(String.Concat("#", cr.Name.AsSpan(2)))
+            swA.Write(String.Concat("#", cr.Name.Substring(2)))
             swA.Write(vbCrLf)
 
             ' DXFForm collects drawing X and DXFFormTS drawing Y, and the extents below store X
@@ -111,7 +111,7 @@ Partial Public Class Form1
             'カラーコード間引き
             Dim cr As Color
             cr = Color.FromArgb(doccir.Color.R, doccir.Color.G, doccir.Color.B)
-            swB.Write(String.Concat("#", cr.Name.AsSpan(2)))
+            swB.Write(String.Concat("#", cr.Name.Substring(2)))
             swB.Write(vbCrLf)
 
             ' Only the circle's center goes into the extents, so the radius is covered only as far
@@ -141,7 +141,7 @@ Partial Public Class Form1
                 'カラーコード間引き
                 Dim cr As Color
                 cr = Color.FromArgb(docpoly.Color.R, docpoly.Color.G, docpoly.Color.B)
-                swC.Write(String.Concat("#", cr.Name.AsSpan(2)))
+                swC.Write(String.Concat("#", cr.Name.Substring(2)))
                 swC.Write(vbCrLf)
 
                 DXFForm.Add(Math.Floor(docpoly.Vertexes(q).Position.X * 1000) / 1000)
@@ -200,7 +200,7 @@ Partial Public Class Form1
             'カラーコード間引き
             Dim cr As Color
             cr = Color.FromArgb(docarc.Color.R, docarc.Color.G, docarc.Color.B)
-            swD.Write(String.Concat("#", cr.Name.AsSpan(2)))
+            swD.Write(String.Concat("#", cr.Name.Substring(2)))
             swD.Write(vbCrLf)
 
             ' Only the arc's center goes into the extents, not the five written points.
@@ -236,7 +236,7 @@ Partial Public Class Form1
             'カラーコード間引き
             Dim cr As Color
             cr = Color.FromArgb(doctext.Color.R, doctext.Color.G, doctext.Color.B)
-            swE.Write(String.Concat("#", cr.Name.AsSpan(2)))
+            swE.Write(String.Concat("#", cr.Name.Substring(2)))
             swE.Write(vbCrLf)
 
             DXFForm.Add(Math.Round(doctext.Position.X, 3))

@@ -1,7 +1,6 @@
 Imports System.Diagnostics.Eventing
 Imports System.Drawing.Drawing2D
 Imports System.IO.Ports
-Imports DXFDatalib
 Imports OxyPlot
 Imports OxyPlot.Annotations
 Imports OxyPlot.Axes
