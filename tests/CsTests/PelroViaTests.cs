@@ -55,6 +55,11 @@ namespace CsTests
         }
     }
 
+    [CollectionDefinition("Config", DisableParallelization = true)]
+    public class ConfigCollection
+    {
+    }
+
     public class UtilTests
     {
         [Fact]

@@ -22,22 +22,22 @@ namespace TSTLib.Basic.CoordinateDataOp.Conversion
             FormBorderStyle = FormBorderStyle.FixedDialog;
             StartPosition = FormStartPosition.CenterParent;
             MaximizeBox = MinimizeBox = false;
-            ClientSize = new Size(470, 50 + 35 * rowLabelKeys.Length);
+            ClientSize = new Size(530, 50 + 35 * rowLabelKeys.Length);
             for (int r = 0; r < rowLabelKeys.Length; r++)
             {
                 Controls.Add(new Label { Text = Config.LanguageMap.GetValue(rowLabelKeys[r], ""), Location = new Point(10, 15 + 35 * r), AutoSize = true });
                 ComboBox[] boxes = new ComboBox[CoordConverHandle.Columns.Length];
                 for (int c = 0; c < boxes.Length; c++)
                 {
-                    boxes[c] = new ComboBox { DropDownStyle = ComboBoxStyle.DropDownList, Location = new Point(100 + 72 * c, 12 + 35 * r), Width = 68 };
+                    boxes[c] = new ComboBox { DropDownStyle = ComboBoxStyle.DropDownList, Location = new Point(100 + 84 * c, 12 + 35 * r), Width = 80 };
                     boxes[c].Items.AddRange(CoordConverHandle.Columns);
                     boxes[c].SelectedIndex = c;
                     Controls.Add(boxes[c]);
                 }
                 rows.Add(boxes);
             }
-            Button ok = new Button { Name = "OK_Btn", Text = Config.LanguageMap.GetValue("OK_Btn", "OK"), Location = new Point(290, ClientSize.Height - 33) };
-            Button cancel = new Button { Name = "Cancel_Btn", Text = Config.LanguageMap.GetValue("Cancel_Btn", "Cancel"), Location = new Point(380, ClientSize.Height - 33), DialogResult = DialogResult.Cancel };
+            Button ok = new Button { Name = "OK_Btn", Text = Config.LanguageMap.GetValue("OK_Btn", "OK"), Location = new Point(350, ClientSize.Height - 33) };
+            Button cancel = new Button { Name = "Cancel_Btn", Text = Config.LanguageMap.GetValue("Cancel_Btn", "Cancel"), Location = new Point(440, ClientSize.Height - 33), DialogResult = DialogResult.Cancel };
             ok.Click += OK_Btn_Click;
             Controls.Add(ok);
             Controls.Add(cancel);
