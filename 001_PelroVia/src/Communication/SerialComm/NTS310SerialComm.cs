@@ -39,7 +39,6 @@ namespace PelroVia.Communication.SerialComm
             try
             {
                 backResult = SerialTransData._SerialPort.ReadLine();
-                backResult = SerialTransData.RemoveControlChar(backResult);
             }
             catch (Exception)
             {
@@ -54,6 +53,7 @@ namespace PelroVia.Communication.SerialComm
                         backResult = backResult.Replace(EOTString, "");
                         SerialTransData._SerialPort.Close();
                     }
+                    backResult = SerialTransData.RemoveControlChar(backResult);
                     sendData2MainFrmHandler(backResult);
                 }
             }

@@ -2,6 +2,7 @@ using System;
 using System.IO.Ports;
 using System.Linq;
 using System.Text;
+using System.Threading;
 
 using PelroVia.Assist;
 
@@ -46,6 +47,28 @@ namespace PelroVia.Communication.SerialComm
             else
             {
                 _SerialPort.Open();
+            }
+
+            // Mono never raises DataReceived: there a background poll raises the same handler
+            // while bytes wait, until the port closes.
+            if (_ReceiveDataHandle != null && Type.GetType("Mono.Runtime") != null)
+            {
+                SerialPort port = _SerialPort;
+                SerialDataReceivedEventHandler handle = _ReceiveDataHandle;
+                new Thread(() =>
+                {
+                    try
+                    {
+                        while (port.IsOpen)
+                        {
+                            if (port.BytesToRead > 0) handle(port, null); else Thread.Sleep(20);
+                        }
+                    }
+                    catch (InvalidOperationException)
+                    {
+                        // The port was closed between the check and the read.
+                    }
+                }) { IsBackground = true }.Start();
             }
         }
 
