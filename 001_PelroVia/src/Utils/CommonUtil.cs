@@ -21,6 +21,8 @@ namespace PelroVia.Utils
         /// </summary>
         public static string DetectOS32Or64()
         {
+            // Mono implements no WMI; there the operating system's width answers the same question.
+            if (Type.GetType("Mono.Runtime") != null) return Environment.Is64BitOperatingSystem ? "64" : "32";
             ConnectionOptions op = new ConnectionOptions();
             ManagementScope scope = new ManagementScope("\\\\localhost", op);
             ObjectQuery query = new ObjectQuery("select AddressWidth from Win32_Processor");
