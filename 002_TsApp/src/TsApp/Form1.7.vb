@@ -109,6 +109,7 @@ Partial Public Class Form1
         Try
             If Rbt_DataReceive.Checked = True Then
                 AddHandler PortTS1.DataReceived, AddressOf SerialPortTS1_DataReceived
+                RaiseWhileBytesWait(PortTS1, AddressOf SerialPortTS1_DataReceived)
             Else
                 SerialTimer.Start()
             End If
@@ -119,6 +120,7 @@ Partial Public Class Form1
             PortOpen(PortTS1)
             If Chk_UseTS2.Checked = True Then
                 AddHandler PortTS2.DataReceived, AddressOf SerialPortTS2_DataReceived
+                RaiseWhileBytesWait(PortTS2, AddressOf SerialPortTS2_DataReceived)
                 PortOpen(PortTS2)
             End If
             If Chk_UsePato.Checked = True Then

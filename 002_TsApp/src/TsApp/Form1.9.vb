@@ -488,6 +488,7 @@ Partial Public Class Form1
         ' DataReceived subscription.
         If Rbt_DataReceive.Checked = True Then
             AddHandler PortTS1.DataReceived, AddressOf SerialPortTS1_DataReceived
+            RaiseWhileBytesWait(PortTS1, AddressOf SerialPortTS1_DataReceived)
         Else
             SerialTimer.Start()
         End If
@@ -508,6 +509,7 @@ Partial Public Class Form1
     Private Sub ConnectPort2(sender As Object, e As EventArgs) Handles Btn_Connect2.Click
 
         AddHandler PortTS2.DataReceived, AddressOf SerialPortTS2_DataReceived
+        RaiseWhileBytesWait(PortTS2, AddressOf SerialPortTS2_DataReceived)
 
         Try
             PortOpen(PortTS2)
