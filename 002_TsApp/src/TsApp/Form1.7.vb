@@ -205,11 +205,17 @@ Partial Public Class Form1
         Dim iData As IDataObject
         iData = Clipboard.GetDataObject()
         Dim bm As Bitmap
-        If iData.GetDataPresent(DataFormats.Bitmap) Then
+        If iData IsNot Nothing AndAlso iData.GetDataPresent(DataFormats.Bitmap) Then
             bm = iData.GetData(DataFormats.Bitmap)
+        ElseIf Type.GetType("Mono.Runtime") IsNot Nothing Then
+            ' Mono has no Alt+PrintScreen to fill the clipboard, so the window is copied from the screen.
+            bm = New Bitmap(Width, Height)
+            Graphics.FromImage(bm).CopyFromScreen(Location, Point.Empty, Size)
+        End If
+        If bm IsNot Nothing Then
             ' The file name carries the time to the second, for example Shot20240101120000.png, so
             ' two shots taken within the same second share one name.
-            bm.Save(Environment.GetFolderPath(Environment.SpecialFolder.Desktop) + "\Shot" + Now.ToString("yyyyMMddHHmmss") + ".png", ImageFormat.Png)
+            bm.Save(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "Shot" + Now.ToString("yyyyMMddHHmmss") + ".png"), ImageFormat.Png)
         End If
     End Sub
 

@@ -342,7 +342,8 @@ Partial Public Class Form1
         ' Dgv_Point's header width is used for all three grids, so they are expected to share it.
         ' The 4 pixels leave a gap at the right edge, and RowIndex + 1 numbers rows from 1.
         Dim rc As New Rectangle(e.RowBounds.Location.X, e.RowBounds.Location.Y, Dgv_Point.RowHeadersWidth - 4, e.RowBounds.Height)
-        TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString(), e.InheritedRowStyle.Font, rc, e.InheritedRowStyle.ForeColor, formatFlags)
+        ' Mono leaves the inherited row font empty; the grid's own font is the one it stands for.
+        TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString(), If(e.InheritedRowStyle.Font, DirectCast(sender, DataGridView).Font), rc, e.InheritedRowStyle.ForeColor, formatFlags)
 
     End Sub
 
