@@ -1,5 +1,7 @@
 // Stand-in for the two Visual Basic PowerPacks shapes that CurrentHorLineFrm draws (the PowerPacks
-// library can't be had on this machine): a container control that paints its line shapes.
+// library can't be had on this machine). Like the real container, it covers none of the form's
+// controls: it stays hidden and draws its line shapes on its parent's surface.
+using System;
 using System.Collections.Generic;
 using System.Drawing;
 using System.Windows.Forms;
@@ -28,36 +30,20 @@ namespace Microsoft.VisualBasic.PowerPacks
 
     public class ShapeContainer : UserControl
     {
-        public readonly ShapeCollection Shapes;
+        public readonly List<Shape> Shapes = new List<Shape>();
 
         public ShapeContainer()
         {
-            Shapes = new ShapeCollection(this);
+            Visible = false;
         }
 
-        protected override void OnPaint(PaintEventArgs e)
+        protected override void OnParentChanged(EventArgs e)
         {
-            base.OnPaint(e);
-            foreach (Shape s in Shapes)
+            base.OnParentChanged(e);
+            if (Parent != null)
             {
-                s.Draw(e.Graphics);
+                Parent.Paint += (sender, pe) => Shapes.ForEach(s => s.Draw(pe.Graphics));
             }
-        }
-    }
-
-    public class ShapeCollection : List<Shape>
-    {
-        private readonly Control owner;
-
-        internal ShapeCollection(Control owner)
-        {
-            this.owner = owner;
-        }
-
-        public new void AddRange(IEnumerable<Shape> shapes)
-        {
-            base.AddRange(shapes);
-            owner.Invalidate();
         }
     }
 }
