@@ -53,12 +53,22 @@ namespace CsTests
         /// </summary>
         private void ClickAnswering(string handler, params string[] answers)
         {
+            ClickAnswering(frm, handler, answers);
+        }
+
+        /// <summary>
+        /// An answer "Name=value;..." first fills the named text boxes, or clicks a radio button
+        /// given "click".
+        /// </summary>
+        private void ClickAnswering(Form target, string handler, params string[] answers)
+        {
             Queue<string> queue = new Queue<string>(answers);
+            bool pending = false;
             Timer timer = new Timer { Interval = 200 };
             timer.Tick += (s, e) =>
             {
                 Form dialog = Application.OpenForms.Cast<Form>().LastOrDefault(f => f != frm && f.Visible);
-                if (dialog == null)
+                if (dialog == null || pending)
                 {
                     return;
                 }
@@ -70,17 +80,32 @@ namespace CsTests
                 }
                 string answer = queue.Dequeue();
                 dialogTexts.Add(dialog.Text);
-                ComboBox name = All(dialog).OfType<ComboBox>().FirstOrDefault(c => c.DropDownStyle != ComboBoxStyle.DropDownList);
-                if (name != null && answer != null)
+                pending = true;
+                // Answered after this tick returns, so that a dialog the answer opens gets its own ticks.
+                dialog.BeginInvoke((Action)(() =>
                 {
-                    name.Text = answer;
-                }
-                (dialog.AcceptButton as Button ?? All(dialog).OfType<Button>().First()).PerformClick();
+                    pending = false;
+                    ComboBox name = All(dialog).OfType<ComboBox>().FirstOrDefault(c => c.DropDownStyle != ComboBoxStyle.DropDownList);
+                    if (answer != null && answer.Contains("="))
+                    {
+                        foreach (string[] pair in answer.Split(';').Select(p => p.Split('=')))
+                        {
+                            Control c = All(dialog).First(x => x.Name == pair[0]);
+                            if (c is RadioButton) typeof(RadioButton).GetMethod("OnClick", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(c, new object[] { EventArgs.Empty }); else c.Text = pair[1];
+                        }
+                    }
+                    else if (name != null && answer != null)
+                    {
+                        name.Text = answer;
+                    }
+                    Button[] buttons = All(dialog).OfType<Button>().ToArray();
+                    (dialog.AcceptButton as Button ?? buttons.FirstOrDefault(b => b.Name.StartsWith("OK")) ?? buttons.First()).PerformClick();
+                }));
             };
             timer.Start();
             try
             {
-                Click(handler);
+                target.GetType().GetMethod(handler, BindingFlags.Instance | BindingFlags.NonPublic).Invoke(target, new object[] { target, EventArgs.Empty });
             }
             finally
             {
@@ -194,6 +219,28 @@ namespace CsTests
             Assert.Equal("P1,TREE,200,100,5", File.ReadAllLines(dat)[0]);
             ClickAnswering("DXFSubItem_1_Click", dxf);
             Assert.Contains("P1", File.ReadAllLines(dxf));
+        }
+
+        [Fact]
+        public void LineEditorSendsHorizontalAndVerticalLines()
+        {
+            List<string> sent = new List<string>();
+            using (NTS310_330.Road.LineEditFrm edit = new NTS310_330.Road.LineEditFrm())
+            {
+                edit.SendDataHandle += sent.Add;
+                ClickAnswering(edit, "AddBtn_Click", "StartMileageLabelTextBox=0;StartNLabelTextBox=1000;StartELabelTextBox=2000;StartAngleLabelTextBox=45.3");
+                ClickAnswering(edit, "AddBtn_Click", "BeelineRadBtn=click;LineLengthTextBox=100");
+                ClickAnswering(edit, "AddBtn_Click", "ArcRadBtn=click;ArcRadiusTextBox=500;ArcLenghtTextBox=abc", null, "ArcLenghtTextBox=120");
+                ClickAnswering(edit, "OK_Btn_Click");
+                ClickAnswering(edit, "AddVclBtn_Click", "MileageTextBox=0;HeightTextBox=12.5");
+                ClickAnswering(edit, "AddVclBtn_Click", "MileageTextBox=100;HeightTextBox=13;LengthTextBox=40");
+                ClickAnswering(edit, "OKBtn_Click");
+            }
+            Assert.Equal(new string[0], dialogTexts.Where(t => t.StartsWith("unexpected")));
+            Assert.Equal(new[] { "start 0,1000,2000,45.3\nline 100\narc 500,120\n", "0,12.5,0.000\n100,13,40\n" }, sent);
+            Assert.Empty(dialogTexts.Where(t => t.StartsWith("unexpected")));
+            frm.LineEditFrm_SendDataHandle(sent[0]);
+            Assert.Equal(new[] { "start 0,1000,2000,45.3", "line 100", "arc 500,120" }, Lines());
         }
 
         [Fact]
