@@ -6,9 +6,8 @@ namespace TSTLib.Basic.FileDataOperate.NTS310.RAW
     {
     }
 
-    public class RAWDataVOGetter_310 : IDataVOGetter
+    public class RAWDataVOGetter_310 : DataVOGetter<RAW_DataVO_310>
     {
-        public IDataVO GetDataVO() { return new RAW_DataVO_310(); }
     }
 }
 
@@ -20,9 +19,8 @@ namespace TSTLib.Basic.FileDataOperate.NTS310.PTS
         public byte Unit { get; set; }
     }
 
-    public class PointsVOGetter_310 : IDataVOGetter
+    public class PointsVOGetter_310 : DataVOGetter<PointsVO_310>
     {
-        public IDataVO GetDataVO() { return new PointsVO_310(); }
     }
 }
 
@@ -40,9 +38,8 @@ namespace TSTLib.Basic.FileDataOperate.NTS310.HAL
         protected override double D3InDegrees { get { return D3 * 180 / Math.PI; } }
     }
 
-    public class HalignVOGetter_310 : IDataVOGetter
+    public class HalignVOGetter_310 : DataVOGetter<HalignVO_310>
     {
-        public IDataVO GetDataVO() { return new HalignVO_310(); }
     }
 
     public static class HalignHelper
@@ -63,9 +60,8 @@ namespace TSTLib.Basic.FileDataOperate.NTS310.VCL
     {
     }
 
-    public class ValignVOGetter_310 : IDataVOGetter
+    public class ValignVOGetter_310 : DataVOGetter<ValignVO_310>
     {
-        public IDataVO GetDataVO() { return new ValignVO_310(); }
     }
 }
 
@@ -88,8 +84,7 @@ namespace TSTLib.Basic.FileDataOperate.NTS310.Code
         }
     }
 
-    public class CodeVOGetter_310 : IDataVOGetter
+    public class CodeVOGetter_310 : DataVOGetter<CodeVO_310>
     {
-        public IDataVO GetDataVO() { return new CodeVO_310(); }
     }
 }

@@ -4,9 +4,8 @@ namespace TSTLib.Basic.FileDataOperate.NTS330RM.RAW
     {
     }
 
-    public class RAWDataVOGetter_330RM : IDataVOGetter
+    public class RAWDataVOGetter_330RM : DataVOGetter<RAWDataVO_330RM>
     {
-        public IDataVO GetDataVO() { return new RAWDataVO_330RM(); }
     }
 }
 
@@ -18,9 +17,8 @@ namespace TSTLib.Basic.FileDataOperate.NTS330RM.PTS
         public byte UnitDist { get; set; }
     }
 
-    public class PointsVOGetter_330RM : IDataVOGetter
+    public class PointsVOGetter_330RM : DataVOGetter<PointsVO_330RM>
     {
-        public IDataVO GetDataVO() { return new PointsVO_330RM(); }
     }
 }
 
@@ -38,9 +36,8 @@ namespace TSTLib.Basic.FileDataOperate.NTS330RM.HAL
         protected override double D3InDegrees { get { return D3 / 3600; } }
     }
 
-    public class HalignVOGetter_330RM : IDataVOGetter
+    public class HalignVOGetter_330RM : DataVOGetter<HalignVO_330RM>
     {
-        public IDataVO GetDataVO() { return new HalignVO_330RM(); }
     }
 }
 
@@ -51,9 +48,8 @@ namespace TSTLib.Basic.FileDataOperate.NTS330RM.VCL
         public int State { get; set; }
     }
 
-    public class ValignVOGetter_330RM : IDataVOGetter
+    public class ValignVOGetter_330RM : DataVOGetter<ValignVO_330RM>
     {
-        public IDataVO GetDataVO() { return new ValignVO_330RM(); }
     }
 }
 
@@ -70,8 +66,7 @@ namespace TSTLib.Basic.FileDataOperate.NTS330RM.Code
         }
     }
 
-    public class CodeVOGetter_330RM : IDataVOGetter
+    public class CodeVOGetter_330RM : DataVOGetter<CodeVO_330RM>
     {
-        public IDataVO GetDataVO() { return new CodeVO_330RM(); }
     }
 }

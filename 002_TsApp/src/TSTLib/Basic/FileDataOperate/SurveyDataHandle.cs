@@ -23,6 +23,17 @@ namespace TSTLib.Basic.FileDataOperate
     }
 
     /// <summary>
+    /// The getter of the record class T.
+    /// </summary>
+    public abstract class DataVOGetter<T> : IDataVOGetter where T : IDataVO, new()
+    {
+        public IDataVO GetDataVO()
+        {
+            return new T();
+        }
+    }
+
+    /// <summary>
     /// Where one property of a record lies: byte offset, length and type (byte, int, double or string).
     /// </summary>
     public class FieldPosition
