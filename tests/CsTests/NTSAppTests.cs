@@ -222,6 +222,33 @@ namespace CsTests
         }
 
         [Fact]
+        public void ColumnOrderDialogRefusesARepeatedColumnAndReturnsTheChosenOrders()
+        {
+            using (TSTLib.Basic.CoordinateDataOp.Conversion.CoordConverFrm order = new TSTLib.Basic.CoordinateDataOp.Conversion.CoordConverFrm())
+            {
+                ComboBox[] boxes = All(order).OfType<ComboBox>().ToArray();
+                boxes[1].SelectedItem = "PointName";
+                order.Show();
+                int hints = 0;
+                using (Timer closer = new Timer { Interval = 200 })
+                {
+                    closer.Tick += (s, e) => Application.OpenForms.Cast<Form>().Where(f => f != order && f != frm && f.Visible).ToList().ForEach(f => { hints++; f.Close(); });
+                    closer.Start();
+                    ((Button)order.AcceptButton).PerformClick();
+                }
+                Assert.Equal(1, hints);
+                Assert.NotEqual(DialogResult.OK, order.DialogResult);
+                boxes[1].SelectedItem = "N";
+                boxes[6].SelectedItem = "E";
+                boxes[7].SelectedItem = "N";
+                ((Button)order.AcceptButton).PerformClick();
+                Assert.Equal(DialogResult.OK, order.DialogResult);
+                Assert.Equal("PointName,N,E,Z,Code", order.fromStr);
+                Assert.Equal("PointName,E,N,Z,Code", order.toStr);
+            }
+        }
+
+        [Fact]
         public void LineEditorSendsHorizontalAndVerticalLines()
         {
             List<string> sent = new List<string>();
