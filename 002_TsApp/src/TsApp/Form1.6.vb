@@ -225,8 +225,8 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub Alram()
         Dim pointDict As New Dictionary(Of String, PointF)
-        ' Points go in sorted by name. Only the first point of a duplicated name and drops
-        ' the rest.
+        ' Points go in sorted by name. The first point of a duplicated name is kept and the
+        ' rest are dropped.
         For Each mp In polygon1List.OrderBy(Function(i) i.name)
             Dim ptName = mp.name
             ' Single keeps about seven significant digits, so large coordinates are rounded here
