@@ -1,5 +1,6 @@
 ' Stand-in for OxyPlot.WindowsForms.PlotView (that package is not served here): a Control that shows
-' an OxyPlot.Core PlotModel through OxyPlot's own rendering on a small GDI+ render context, and hands
+' an OxyPlot.Core PlotModel through OxyPlot's own rendering on a small GDI+ render context (an
+' invalidated model is updated at paint time, just before it is rendered), and hands
 ' mouse and keys to the Controller so that pan, reset and Axis.InverseTransform work.
 Imports System.Collections.Generic
 Imports System.Drawing
@@ -15,6 +16,8 @@ Namespace OxyPlot.WindowsForms
 
         Private _model As PlotModel
         Private ReadOnly defaultController As New PlotController()
+        Private updatePending As Boolean
+        Private updateDataPending As Boolean
 
         Public Property Controller As IPlotController
         Public Property PanCursor As Cursor = Cursors.Hand
@@ -66,7 +69,8 @@ Namespace OxyPlot.WindowsForms
         End Property
 
         Public Sub InvalidatePlot(Optional updateData As Boolean = True) Implements IPlotView.InvalidatePlot
-            If _model IsNot Nothing Then DirectCast(_model, IPlotModel).Update(updateData)
+            updatePending = True
+            updateDataPending = updateDataPending OrElse updateData
             If IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf Invalidate)) Else Invalidate()
         End Sub
 
@@ -74,10 +78,15 @@ Namespace OxyPlot.WindowsForms
             MyBase.OnPaint(e)
             If _model Is Nothing Then Return
             Dim m As IPlotModel = _model
-            Using rc As New GraphicsRenderContext(e.Graphics)
-                If Not _model.Background.IsUndefined() Then e.Graphics.Clear(ToColor(_model.Background))
-                m.Render(rc, ClientArea)
-            End Using
+            SyncLock _model.SyncRoot
+                If updatePending Then m.Update(updateDataPending)
+                updatePending = False
+                updateDataPending = False
+                Using rc As New GraphicsRenderContext(e.Graphics)
+                    If Not _model.Background.IsUndefined() Then e.Graphics.Clear(ToColor(_model.Background))
+                    m.Render(rc, ClientArea)
+                End Using
+            End SyncLock
         End Sub
 
         Protected Overrides Sub OnResize(e As EventArgs)

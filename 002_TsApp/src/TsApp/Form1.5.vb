@@ -272,7 +272,7 @@ Partial Public Class Form1
 
         ' Pure white or black is replaced by the text colour so the line does not vanish against
         ' the chart background. The match is on the exact string only.
-        If values(4).Substring(0) = "#FFFFFF" Or values(4).Substring(0) = "#000000" Then
+        If values(4).Substring(0) = "#FFFFFF" Or values(4).Substring(0) = "#ffffff" Or values(4).Substring(0) = "#000000" Then
             polyline.Color = ToOxyColor(dxfColor)
         Else
             polyline.Color = ToOxyColor(ColorTranslator.FromHtml(values(4).Substring(0)))
@@ -311,7 +311,7 @@ Partial Public Class Form1
 
         ' For circles the colour is in values(3), and white or black is replaced in the same way
         ' as for lines.
-        If values(3).Substring(0) = "#FFFFFF" Or values(3).Substring(0) = "#000000" Then
+        If values(3).Substring(0) = "#FFFFFF" Or values(3).Substring(0) = "#ffffff" Or values(3).Substring(0) = "#000000" Then
             circle.Stroke = ToOxyColor(dxfColor)
         Else
             circle.Stroke = ToOxyColor(ColorTranslator.FromHtml(values(3).Substring(0)))

@@ -22,7 +22,7 @@ Partial Public Class Form1
 
         ' Exact, case-sensitive match: pure white or black from the file is replaced by dxfColor.
         ' Substring(0) returns the whole field.
-        If values(10).Substring(0) = "#FFFFFF" Or values(10).Substring(0) = "#000000" Then
+        If values(10).Substring(0) = "#FFFFFF" Or values(10).Substring(0) = "#ffffff" Or values(10).Substring(0) = "#000000" Then
             arc.Color = ToOxyColor(dxfColor)
         Else
             arc.Color = ToOxyColor(ColorTranslator.FromHtml(values(10).Substring(0)))
