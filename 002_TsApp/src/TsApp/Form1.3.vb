@@ -299,6 +299,8 @@ Partial Public Class Form1
         If posY < screenBounds.Top Then posY = screenBounds.Top
         If posX + width > screenBounds.Right Then posX = screenBounds.Right - width
         If posY + height > screenBounds.Bottom Then posY = screenBounds.Bottom - height
+        ' Mono applies the designer's CenterScreen after Load, over the position set here.
+        Me.StartPosition = FormStartPosition.Manual
         ' 最小化されていた場合、最小化を解除
         If state = FormWindowState.Minimized Then
             Me.WindowState = FormWindowState.Normal

@@ -208,9 +208,12 @@ Partial Public Class Form1
         If iData IsNot Nothing AndAlso iData.GetDataPresent(DataFormats.Bitmap) Then
             bm = iData.GetData(DataFormats.Bitmap)
         ElseIf Type.GetType("Mono.Runtime") IsNot Nothing Then
-            ' Mono has no Alt+PrintScreen to fill the clipboard, so the window is copied from the screen.
-            bm = New Bitmap(Width, Height)
-            Graphics.FromImage(bm).CopyFromScreen(Location, Point.Empty, Size)
+            ' Mono has no Alt+PrintScreen to fill the clipboard, so the part of the window that is on
+            ' the screen is copied from it, to a desktop folder made when there is none yet.
+            Dim shown = Rectangle.Intersect(Bounds, Screen.FromControl(Me).Bounds)
+            bm = New Bitmap(shown.Width, shown.Height)
+            Graphics.FromImage(bm).CopyFromScreen(shown.Location, Point.Empty, shown.Size)
+            Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
         End If
         If bm IsNot Nothing Then
             ' The file name carries the time to the second, for example Shot20240101120000.png, so

@@ -27,14 +27,17 @@ Partial Public Class Form1
             Dim checkBoxCell As DataGridViewCheckBoxCell = TryCast(Dgv_Target.Rows(e.RowIndex).Cells(e.ColumnIndex), DataGridViewCheckBoxCell)
             Try
                 ' A checkbox click stays in edit mode until the cell is left. Committing first
-                ' lets TargetSeries read the new value instead of the old one.
-                If Dgv_Target.IsCurrentCellDirty Then
+                ' lets TargetSeries read the new value instead of the old one. Mono leaves the cell
+                ' in edit mode without marking it dirty.
+                If Dgv_Target.IsCurrentCellDirty OrElse Dgv_Target.IsCurrentCellInEditMode Then
                     Dgv_Target.CommitEdit(DataGridViewDataErrorContexts.Commit)
                     TargetSeries(Pv_Target.Model)
                 End If
             Catch ex As System.InvalidCastException
                 If MessageBox.Show("次点がありません", "NG", MessageBoxButtons.OK, MessageBoxIcon.Warning) = DialogResult.OK Then
                     checkBoxCell.Value = Not CBool(checkBoxCell.Value)
+                    ' Mono keeps the tick as the edited value, which EndEdit would write back.
+                    Dgv_Target.CancelEdit()
                     Dgv_Target.EndEdit()
                 End If
             End Try
@@ -341,7 +344,7 @@ Partial Public Class Form1
     Private Sub Btn_DGV_HosenEdit_Click(sender As Object, e As EventArgs) Handles Btn_DGV_HosenEdit.Click
         ' The external editor writes the CSV directly. The grid shows the changes only after the
         ' 更新 button reloads the file.
-        Process.Start(Application.StartupPath & "\CsvEditor\SolmebexCsvEditor.exe", Application.StartupPath & "\Data\Hosen.csv")
+        Process.Start(IO.Path.Combine(Application.StartupPath, "CsvEditor", "SolmebexCsvEditor.exe"), """" & IO.Path.Combine(Application.StartupPath, "Data", "Hosen.csv") & """")
     End Sub
 
     '法線更新
@@ -443,7 +446,7 @@ Partial Public Class Form1
 
     '測点編集
     Private Sub Btn_DGV_PointEdit_Click(sender As Object, e As EventArgs) Handles Btn_DGV_PointEdit.Click
-        Process.Start(Application.StartupPath & "\CsvEditor\SolmebexCsvEditor.exe", Application.StartupPath & "\Data\Point.csv")
+        Process.Start(IO.Path.Combine(Application.StartupPath, "CsvEditor", "SolmebexCsvEditor.exe"), """" & IO.Path.Combine(Application.StartupPath, "Data", "Point.csv") & """")
     End Sub
 
     '測点更新読み込み

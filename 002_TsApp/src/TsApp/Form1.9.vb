@@ -586,8 +586,8 @@ Partial Public Class Form1
 
     End Sub
 
-    'パトライト使用
-    Private Sub Chk_UsePato_CheckStateChanged(sender As Object, e As EventArgs) Handles Chk_UsePato.CheckStateChanged
+    'パトライト使用 (Mono raises only CheckedChanged when the box is ticked in code)
+    Private Sub Chk_UsePato_CheckStateChanged(sender As Object, e As EventArgs) Handles Chk_UsePato.CheckStateChanged, Chk_UsePato.CheckedChanged
 
         If Chk_UsePato.Checked = True Then
             GroupBox_Pato.Enabled = True
