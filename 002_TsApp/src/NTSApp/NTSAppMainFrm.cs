@@ -315,10 +315,11 @@ namespace NTSApp
         private void SetCOMData2TextBoxHandle(string data)
         {
             // Invoke runs the append on the text box's thread and blocks the caller until it
-            // finishes. The whole Text is reassigned on each chunk.
+            // finishes. The whole Text is reassigned on each chunk. A CR becomes the line break
+            // that the Windows box makes of it; Mono's box does not break on it.
             richTextBox.Invoke((EventHandler)(delegate
             {
-                richTextBox.Text = richTextBox.Text + data;
+                richTextBox.Text = richTextBox.Text + data.Replace("\r\n", "\n").Replace('\r', '\n');
             }));
         }
         /// <summary>

@@ -57,6 +57,9 @@ namespace NTS310_330.Road
             // start item.
             ModifyDataGridViewFieldName(HorLineItemEnum.Start);
             ModifyDataGridViewFieldName();
+            // Mono makes each grid's columns again from its table when the grid first shows.
+            HAL_DataGridView.DataBindingComplete += (sender, e) => { if (e.ListChangedType == System.ComponentModel.ListChangedType.Reset) ModifyDataGridViewFieldName(HorLineItemEnum.Start); };
+            VclDataGridView.DataBindingComplete += (sender, e) => { if (e.ListChangedType == System.ComponentModel.ListChangedType.Reset) ModifyDataGridViewFieldName(); };
         }
 
         private void SetControlsText()

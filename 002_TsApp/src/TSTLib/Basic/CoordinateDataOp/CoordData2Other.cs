@@ -11,17 +11,26 @@ namespace TSTLib.Basic.CoordinateData.Conversion2Other
     /// </summary>
     public class CoordData2CASS
     {
+        /// <summary>
+        /// The lines are read before the file is asked for, because SaveFileDlg deletes the file
+        /// chosen: a bad line leaves every file as it was.
+        /// </summary>
         public void Conver2CASS(string format, List<string> lines)
         {
-            Write(format, lines, CommonUtil.SaveFileDlg("*.dat|*.dat"));
+            List<CoordVO> coords = CoordConverHandle.ConverStrings2List(format, lines);
+            Write(coords, CommonUtil.SaveFileDlg("*.dat|*.dat"));
+        }
+
+        public void Write(string format, List<string> lines, string fileName)
+        {
+            Write(CoordConverHandle.ConverStrings2List(format, lines), fileName);
         }
 
         /// <summary>
         /// Nothing is written for a null fileName (a cancelled dialog).
         /// </summary>
-        public void Write(string format, List<string> lines, string fileName)
+        private static void Write(List<CoordVO> coords, string fileName)
         {
-            List<CoordVO> coords = CoordConverHandle.ConverStrings2List(format, lines);
             List<string> rows = CoordConverHandle.ConverList2Strings("PointName,Code,E,N,Z", coords);
             FileUtil.Write2NewFile(string.Join("\r\n", rows.ToArray()) + "\r\n", fileName);
         }
@@ -32,17 +41,25 @@ namespace TSTLib.Basic.CoordinateData.Conversion2Other
     /// </summary>
     public class CoordData2DXF
     {
+        /// <summary>
+        /// As in CoordData2CASS, the lines are read before the file is asked for.
+        /// </summary>
         public void Conver2DXF(string format, List<string> lines)
         {
-            Write(format, lines, CommonUtil.SaveFileDlg("*.dxf|*.dxf"));
+            List<CoordVO> coords = CoordConverHandle.ConverStrings2List(format, lines);
+            Write(coords, CommonUtil.SaveFileDlg("*.dxf|*.dxf"));
+        }
+
+        public void Write(string format, List<string> lines, string fileName)
+        {
+            Write(CoordConverHandle.ConverStrings2List(format, lines), fileName);
         }
 
         /// <summary>
         /// Nothing is written for a null fileName (a cancelled dialog).
         /// </summary>
-        public void Write(string format, List<string> lines, string fileName)
+        private static void Write(List<CoordVO> coords, string fileName)
         {
-            List<CoordVO> coords = CoordConverHandle.ConverStrings2List(format, lines);
             StringBuilder dxf = new StringBuilder("0\r\nSECTION\r\n2\r\nENTITIES\r\n");
             foreach (CoordVO c in coords)
             {
