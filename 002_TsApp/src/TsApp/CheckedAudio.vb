@@ -1,10 +1,10 @@
+' Stand-in for My.Computer.Audio, with the two members Form1 calls. Mono's run-time loads the
+' file on a worker thread and throws there, which ends the program; this checks the file on
+' the caller's thread and raises what .NET raises, then plays it in the background.
 Imports System.IO
 Imports System.Media
 
 Namespace My
-    ' Stand-in for My.Computer.Audio, with the two members Form1 calls. Mono's run-time loads the
-    ' file on a worker thread and throws there, which ends the program; this checks the file on
-    ' the caller's thread and raises what .NET raises, then plays it in the background.
     Partial Friend Class MyComputer
         Public Shadows ReadOnly Property Audio As New CheckedAudio()
     End Class
