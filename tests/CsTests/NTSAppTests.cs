@@ -219,8 +219,8 @@ namespace CsTests
             Assert.Equal("P1,TREE,200,100,5", File.ReadAllLines(dat)[0]);
             ClickAnswering("DXFSubItem_1_Click", dxf);
             Assert.Contains("P1", File.ReadAllLines(dxf));
-            // A bad line is refused before any file is asked for, so the chosen file stays.
-            box.Text = "P1,100";
+            // A bad number is refused before any file is asked for, so the chosen file stays.
+            box.Text = "P1,1x00,200,5,TREE";
             ClickAnswering("DXFSubItem_1_Click", dxf, null);
             Assert.Contains("P1", File.ReadAllLines(dxf));
         }

@@ -446,10 +446,12 @@ Partial Public Class Form1
     ''' <summary>
     ''' DataReceived is raised on a serial-port worker thread, so the log update is marshalled to
     ''' the UI thread. Invoke is synchronous: this thread waits until UpdateTxt_LogTS1 has finished.
+    ''' It goes through the form, whose handle exists from the start: Txt_LogTS1 has none until its
+    ''' tab is shown, and Mono's Invoke then runs the delegate on the calling thread.
     ''' </summary>
     Private Sub SerialPortTS1_DataReceived(sender As Object, e As SerialDataReceivedEventArgs)
         ' コントロールに対して呼び出し元と同じスレッドから、デリゲートを実行する
-        Txt_LogTS1.Invoke(New myDelegate(AddressOf UpdateTxt_LogTS1))
+        Me.Invoke(New myDelegate(AddressOf UpdateTxt_LogTS1))
     End Sub
 End Class
 End Namespace

@@ -304,9 +304,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub SerialPortTS2_DataReceived(sender As Object, e As SerialDataReceivedEventArgs)
-        ' Invoke runs UpdateTxt_LogTS2 on the thread that owns Txt_LogTS2 and blocks the serial
-        ' event until it returns.
-        Txt_LogTS2.Invoke(New myDelegate(AddressOf UpdateTxt_LogTS2))
+        ' Invoke runs UpdateTxt_LogTS2 on the thread that owns the form and blocks the serial
+        ' event until it returns. As for TS1, it goes through the form, not the log box.
+        Me.Invoke(New myDelegate(AddressOf UpdateTxt_LogTS2))
     End Sub
 
     Public Sub UpdateTxt_LogTS2()

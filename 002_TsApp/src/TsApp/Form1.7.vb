@@ -191,25 +191,29 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Btn_Screenshot_Click(sender As Object, e As EventArgs) Handles Btn_Screenshot.Click
-        Me.Activate()
-        Thread.Sleep(MaxLines)
-        ' Alt+PrintScreen copies the active window to the clipboard, which is why the form is
-        ' activated before each send.
-        SendKeys.SendWait("%{PRTSC}")
-        Me.Activate()
-        Thread.Sleep(MaxLines)
-        SendKeys.SendWait("%{PRTSC}")
-        Me.Activate()
-        Thread.Sleep(MaxLines)
-        SendKeys.SendWait("%{PRTSC}")
         Dim iData As IDataObject
-        iData = Clipboard.GetDataObject()
+        ' Under Mono the keys fill no clipboard and sending them can end the program, so they are
+        ' not sent there.
+        If Type.GetType("Mono.Runtime") Is Nothing Then
+            Me.Activate()
+            Thread.Sleep(MaxLines)
+            ' Alt+PrintScreen copies the active window to the clipboard, which is why the form is
+            ' activated before each send.
+            SendKeys.SendWait("%{PRTSC}")
+            Me.Activate()
+            Thread.Sleep(MaxLines)
+            SendKeys.SendWait("%{PRTSC}")
+            Me.Activate()
+            Thread.Sleep(MaxLines)
+            SendKeys.SendWait("%{PRTSC}")
+            iData = Clipboard.GetDataObject()
+        End If
         Dim bm As Bitmap
         If iData IsNot Nothing AndAlso iData.GetDataPresent(DataFormats.Bitmap) Then
             bm = iData.GetData(DataFormats.Bitmap)
         ElseIf Type.GetType("Mono.Runtime") IsNot Nothing Then
-            ' Mono has no Alt+PrintScreen to fill the clipboard, so the part of the window that is on
-            ' the screen is copied from it, to a desktop folder made when there is none yet.
+            ' Under Mono the part of the window that is on the screen is copied from it, to a
+            ' desktop folder made when there is none yet.
             Dim shown = Rectangle.Intersect(Bounds, Screen.FromControl(Me).Bounds)
             bm = New Bitmap(shown.Width, shown.Height)
             Graphics.FromImage(bm).CopyFromScreen(shown.Location, Point.Empty, shown.Size)

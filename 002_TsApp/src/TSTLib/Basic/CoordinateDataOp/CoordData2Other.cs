@@ -42,23 +42,23 @@ namespace TSTLib.Basic.CoordinateData.Conversion2Other
     public class CoordData2DXF
     {
         /// <summary>
-        /// As in CoordData2CASS, the lines are read before the file is asked for.
+        /// As in CoordData2CASS, the lines are read, and their numbers parsed, before the file is asked for.
         /// </summary>
         public void Conver2DXF(string format, List<string> lines)
         {
-            List<CoordVO> coords = CoordConverHandle.ConverStrings2List(format, lines);
-            Write(coords, CommonUtil.SaveFileDlg("*.dxf|*.dxf"));
-        }
-
-        public void Write(string format, List<string> lines, string fileName)
-        {
-            Write(CoordConverHandle.ConverStrings2List(format, lines), fileName);
+            string dxf = Text(CoordConverHandle.ConverStrings2List(format, lines));
+            FileUtil.Write2NewFile(dxf, CommonUtil.SaveFileDlg("*.dxf|*.dxf"));
         }
 
         /// <summary>
         /// Nothing is written for a null fileName (a cancelled dialog).
         /// </summary>
-        private static void Write(List<CoordVO> coords, string fileName)
+        public void Write(string format, List<string> lines, string fileName)
+        {
+            FileUtil.Write2NewFile(Text(CoordConverHandle.ConverStrings2List(format, lines)), fileName);
+        }
+
+        private static string Text(List<CoordVO> coords)
         {
             StringBuilder dxf = new StringBuilder("0\r\nSECTION\r\n2\r\nENTITIES\r\n");
             foreach (CoordVO c in coords)
@@ -68,7 +68,7 @@ namespace TSTLib.Basic.CoordinateData.Conversion2Other
                 dxf.Append("0\r\nTEXT\r\n8\r\n0\r\n10\r\n" + e + "\r\n20\r\n" + n + "\r\n30\r\n" + z + "\r\n40\r\n1.0\r\n1\r\n" + c.PointName + "\r\n");
             }
             dxf.Append("0\r\nENDSEC\r\n0\r\nEOF\r\n");
-            FileUtil.Write2NewFile(dxf.ToString(), fileName);
+            return dxf.ToString();
         }
 
         /// <summary>
