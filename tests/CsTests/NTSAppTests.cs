@@ -113,6 +113,13 @@ namespace CsTests
             }
         }
 
+        private static void ClickRow(Form form, string grid, int row, string handler)
+        {
+            DataGridView view = (DataGridView)All(form).First(c => c.Name == grid);
+            view.CurrentCell = view.Rows[row].Cells.Cast<DataGridViewCell>().First(c => c.Visible);
+            form.GetType().GetMethod(handler, BindingFlags.Instance | BindingFlags.NonPublic).Invoke(form, new object[] { view, null });
+        }
+
         private static IEnumerable<Control> All(Control parent)
         {
             foreach (Control c in parent.Controls)
@@ -164,6 +171,13 @@ namespace CsTests
             Click("RAWConvertHVMenuItem_Click");
             Assert.Equal("SD      45.1234,90.0000,10.000", Lines()[5]);
             Click("RAWConvertHVMenuItem_Click");
+            // A line too short to read stops the swap with an error and leaves the box as it was.
+            string raw = box.Text;
+            box.Text = raw.Replace("SS      P1,1.800,TREE", "SS");
+            string bad = box.Text;
+            ClickAnswering("RAWConvertHVMenuItem_Click", (string)null);
+            Assert.Equal(bad, box.Text);
+            box.Text = raw;
             string txt = NewPath(".txt");
             ClickAnswering("RAWConverSelfMenuItem_Click", txt);
             Assert.Equal("ST1,BS1,0.0000,1.500,P1,1.800,10.000,45.1234,90.0000,TREE", File.ReadAllLines(txt)[0]);
@@ -191,10 +205,10 @@ namespace CsTests
         [Fact]
         public void SavedInstrumentFilesOpenAsTheSameText()
         {
-            string pts = NewPath(".PTS"), hal = NewPath(".HAL"), lib = NewPath(".LIB");
+            string pts = NewPath(".pts"), hal = NewPath(".HAL"), lib = NewPath(".LIB");
             box.Text = "P1,100,200,5,TREE";
             ClickAnswering("SavePTSSubItem_330RM_Click", null, pts, null);
-            Assert.True(File.Exists(pts.Replace("PTS", "RAW")));
+            Assert.True(File.Exists(Path.ChangeExtension(pts, "RAW")));
             box.Text = "";
             ClickAnswering("OpenPTSSubItem_330RM_Click", pts);
             Assert.Equal(new[] { "P1,100,200,5,TREE" }, Lines());
@@ -203,6 +217,12 @@ namespace CsTests
             box.Text = "";
             ClickAnswering("OpenHALSubItem_310_Click", hal);
             Assert.Equal(new[] { "start 0,1000,2000,45.3", "line 100", "arc 500,120", "spiral 80,500,0" }, Lines());
+            // A plain Save after an instrument save asks for a text file and leaves the instrument file.
+            long halSize = new FileInfo(hal).Length;
+            string txt = NewPath(".txt");
+            ClickAnswering("SaveMenuItem_Click", txt);
+            Assert.Equal(halSize, new FileInfo(hal).Length);
+            Assert.True(File.Exists(txt));
             box.Text = "TREE\nWALL";
             ClickAnswering("SaveLIBSubItem_310_Click", lib);
             Assert.Equal(500 * 16, new FileInfo(lib).Length);
@@ -262,9 +282,18 @@ namespace CsTests
                 ClickAnswering(edit, "AddBtn_Click", "StartMileageLabelTextBox=0;StartNLabelTextBox=1000;StartELabelTextBox=2000;StartAngleLabelTextBox=45.3");
                 ClickAnswering(edit, "AddBtn_Click", "BeelineRadBtn=click;LineLengthTextBox=100");
                 ClickAnswering(edit, "AddBtn_Click", "ArcRadBtn=click;ArcRadiusTextBox=500;ArcLenghtTextBox=abc", null, "ArcLenghtTextBox=120");
+                // A deleted row is no longer selected: a second Delete only asks for a row.
+                ClickAnswering(edit, "AddBtn_Click", "BeelineRadBtn=click;LineLengthTextBox=50");
+                ClickRow(edit, "HAL_DataGridView", 3, "HAL_dataGridView_MouseClick");
+                ClickAnswering(edit, "DelBtn_Click", (string)null);
+                ClickAnswering(edit, "DelBtn_Click", (string)null);
                 ClickAnswering(edit, "OK_Btn_Click");
                 ClickAnswering(edit, "AddVclBtn_Click", "MileageTextBox=0;HeightTextBox=12.5");
                 ClickAnswering(edit, "AddVclBtn_Click", "MileageTextBox=100;HeightTextBox=13;LengthTextBox=40");
+                ClickAnswering(edit, "AddVclBtn_Click", "MileageTextBox=200;HeightTextBox=14;LengthTextBox=40");
+                ClickRow(edit, "VclDataGridView", 2, "VclDataGridView_MouseClick");
+                ClickAnswering(edit, "DeleteVclBtn_Click", (string)null);
+                ClickAnswering(edit, "DeleteVclBtn_Click", (string)null);
                 ClickAnswering(edit, "OKBtn_Click");
             }
             Assert.Equal(new string[0], dialogTexts.Where(t => t.StartsWith("unexpected")));
@@ -304,6 +333,17 @@ namespace CsTests
                 Assert.Equal("串口通讯参数", serial.Text);
                 ComboBox parity = (ComboBox)typeof(PelroVia.Communication.SerialComm.SerialCommFrm).GetField("ParityComboBox", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(serial);
                 Assert.Equal(new object[] { "无", "奇校验", "偶校验" }, parity.Items.Cast<object>().ToArray());
+                // A typed baud rate that is no number, and a typed parity not in the list, are refused with a hint.
+                ComboBox port = (ComboBox)All(serial).First(c => c.Name == "COMPort_cb");
+                port.Items.Add("COM1");
+                port.SelectedItem = "COM1";
+                All(serial).First(c => c.Name == "BaudratesComboBox").Text = "96OO";
+                ClickAnswering(serial, "OK_Btn_Click", (string)null);
+                All(serial).First(c => c.Name == "BaudratesComboBox").Text = "9600";
+                parity.Text = "偶";
+                ClickAnswering(serial, "OK_Btn_Click", (string)null);
+                Assert.Equal(2, dialogTexts.Count(t => t == ""));
+                Assert.NotEqual(DialogResult.OK, serial.DialogResult);
             }
         }
     }

@@ -102,6 +102,9 @@ namespace CsTests
             Assert.Equal("a\nb", StringUtil.EnterOperateN("a\r\nb"));
             Assert.Equal("ab  ", StringUtil.ConvertStrWithLength("ab", 4));
             Assert.Equal("abcd", StringUtil.ConvertStrWithLength("abcdef", 4));
+            Assert.Equal("abcde", StringUtil.StrMatchHandle("abcdefgh", 5));
+            Assert.Equal("ab   ", StringUtil.StrMatchHandle("ab", 5));
+            Assert.Equal("x = 1", StringUtil.RemoveSymbolFromString("x = 1 AND ", " AND"));
         }
     }
 }

@@ -59,6 +59,13 @@ namespace CsTests
                     lines.Clear();
                     SerialTransData.SetReceiveDataHandle(NTS310SerialComm.ReceiveDataNTS310Handle);
                     SerialTransData.InitSerialPort(Param());
+                    if (round == 1)
+                    {
+                        // Starting again while the port is open closes the first port.
+                        System.IO.Ports.SerialPort first = SerialTransData._SerialPort;
+                        SerialTransData.InitSerialPort(Param());
+                        Assert.False(first.IsOpen);
+                    }
                     using (FileStream device = new FileStream(dev, FileMode.Open, FileAccess.ReadWrite))
                     {
                         byte[] data = Encoding.ASCII.GetBytes("P1,100,200,5,TREE\r\nP2,110,210,6,WALL\r\n\x04\r\n");
@@ -106,7 +113,8 @@ namespace CsTests
                         received.Append(chunk);
                         if (chunk.Contains("\n") && !chunk.Contains("\x04"))
                         {
-                            device.Write(new byte[] { 0x11, 0x0D, 0x0A }, 0, 3);
+                            // An empty line before the acknowledgement is skipped.
+                            device.Write(new byte[] { 0x0A, 0x11, 0x0D, 0x0A }, 0, 4);
                             device.Flush();
                         }
                     }
@@ -116,7 +124,7 @@ namespace CsTests
             SerialTransData.SetReceiveDataHandle(NTS310SerialComm.ReceiveBackDataNTS310Handle);
             SerialTransData.InitSerialPort(Param());
             NTS310SerialComm.SendDataList = encoded;
-            NTS310SerialComm.SendDataRTS();
+            Assert.True(System.Threading.Tasks.Task.Run(() => NTS310SerialComm.SendDataRTS()).Wait(5000));
             Assert.True(instrument.Join(5000));
             Assert.Equal("P1        ,100,200,5,TREE      \r\n\x04\r\n", received.ToString());
             Assert.False(SerialTransData._SerialPort.IsOpen);

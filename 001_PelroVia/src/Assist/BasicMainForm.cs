@@ -136,6 +136,7 @@ namespace PelroVia.Assist
             {
                 comParam = frm.comParam;
             }
+            frm.Dispose();
         }
 
         #endregion

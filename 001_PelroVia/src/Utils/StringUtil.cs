@@ -8,12 +8,12 @@ namespace PelroVia.Utils
     {
         public static string RemoveSymbolFromString(string str,string symbol)
         {
-            // Trims first so trailing whitespace does not hide the symbol. Each pass drops one
-            // character and trims again, so " a , , " with "," gives "a".
+            // Trims first so trailing whitespace does not hide the symbol. Each pass drops the
+            // symbol and trims again, so " a , , " with "," gives "a".
             str = str.Trim();
             while (str.EndsWith(symbol))
             {
-                str = str.Remove(str.Length - 1);
+                str = str.Remove(str.Length - symbol.Length);
                 str = str.Trim();
             }
             return str;
@@ -133,12 +133,12 @@ namespace PelroVia.Utils
             int orgIstrLen = orgiStr.Length;
             if (orgIstrLen < length)//if the length of orgiStr is less than length，then add space to it
             {
-                int subNum = 10 - orgIstrLen;
+                int subNum = length - orgIstrLen;
                 newStr = orgiStr + StringUtil.AddStr2Length(subNum, " ");
             }
             else
             {
-                newStr = orgiStr.Substring(0, 10);
+                newStr = orgiStr.Substring(0, length);
             }
             return newStr;
         }

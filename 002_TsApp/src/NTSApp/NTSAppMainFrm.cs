@@ -628,9 +628,9 @@ namespace NTSApp
         /// <returns></returns>
         private string SaveFileHelper(string xmlPath, string filter, List<IDataVO> data, int itemNum, byte strfillChar)
         {
-            // This assigns the form-level fileName. After an instrument file is saved, a plain
-            // Save writes the text box to that same path.
-            fileName = CommonUtil.SaveFileDlg(filter);
+            // A local name, as in the open helper: the form-level fileName stays the text file that
+            // a plain Save writes, so it never overwrites the instrument file.
+            string fileName = CommonUtil.SaveFileDlg(filter);
             WriteSurveyDataHandle writeSurveyDataHandle = new WriteSurveyDataHandle(xmlPath);
             writeSurveyDataHandle.Write(data, itemNum, fileName, strfillChar);
             return fileName;
@@ -1100,10 +1100,9 @@ namespace NTSApp
                 }
                 // Length 64 and fill byte 0 match the 330RM PTS open handler.
                 string fileName = SaveFileHelper(Config.AppPath + "\\" + "Config\\Position\\Position_330RM.xml", "*.PTS|*.PTS", list, 64, (byte)0);
-                // The companion name comes from the saved name by replacing "PTS" with "RAW", so
-                // "JOB1.PTS" gives "JOB1.RAW". String.Replace is case-sensitive and acts on every
-                // occurrence in the full path, not only the extension.
-                string newName = fileName.Replace("PTS", "RAW");
+                // The companion name is the saved name with its extension changed to RAW, so
+                // "JOB1.PTS" and "job1.pts" give "JOB1.RAW" and "job1.RAW".
+                string newName = Path.ChangeExtension(fileName, "RAW");
                 FileUtil.NewFileRude(newName);
                 MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SavePTSSubItem_330RM_Hint", "none")); 
                 
@@ -1790,12 +1789,13 @@ namespace NTSApp
             {
                 List<string> dataList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 //转换成对象
-                for (int i = 0; i < dataList.Count; i++)
+                // Each line is read with the line after it, so the last line starts no record.
+                for (int i = 0; i < dataList.Count - 1; i++)
                 {
                     string str = dataList[i];
 
-                    // A line shorter than 8 characters makes Substring throw, which ends parsing
-                    // at that line.
+                    // A line shorter than 8 characters makes Substring throw. The catch below
+                    // passes that on, so the callers show their error rather than partial data.
                     string rawDataType = str.Substring(0, 8).Trim();
                     string flag = str.Substring(8);
                     string[] strs = flag.Split(new char[] { ',' });
@@ -1814,7 +1814,7 @@ namespace NTSApp
                         rDO.Flag = PointType.STATION;
                         rDO.PointName = strs[0];
                         // Values are parsed as Single with the current culture. A number using
-                        // another decimal separator throws, and parsing stops there.
+                        // another decimal separator throws, and the conversion fails.
                         rDO.InstrumentHeight = Single.Parse(strs[1]);
                         rDO.Code = strs[2];
 
@@ -1939,6 +1939,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
+                throw;
             }
             return list;
         }

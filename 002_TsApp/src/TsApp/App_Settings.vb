@@ -193,8 +193,9 @@ Public Class App_Settings
             Dim existingValue = prop.GetValue(existingSettings)
             Dim newValue = prop.GetValue(newSettings)
 
-            ' 既存の値がnullまたはデフォルト値と等しい場合、新しいデフォルト値を設定
-            If IsNothing(existingValue) OrElse existingValue.Equals(GetDefault(prop.PropertyType)) Then
+            ' 既存の値がnullの場合、新しいデフォルト値を設定。A saved zero, False or "" is the
+            ' user's value and stays: entries absent from the file already hold their defaults.
+            If IsNothing(existingValue) Then
                 prop.SetValue(existingSettings, newValue)
             End If
         Next

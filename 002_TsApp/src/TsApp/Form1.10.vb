@@ -172,7 +172,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Btn_SoundPlay_Click(sender As Object, e As EventArgs) Handles Btn_SoundPlay.Click
-        My.Computer.Audio.Play(Txt_SoundDir.Text, AudioPlayMode.Background)
+        Try
+            My.Computer.Audio.Play(Txt_SoundDir.Text, AudioPlayMode.Background)
+        Catch ex As Exception
+            MessageBox.Show("選択したファイルは音声ファイルではありません。", "NG", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
 
     Private Sub Btn_SoundStop_Click(sender As Object, e As EventArgs) Handles Btn_SoundStop.Click

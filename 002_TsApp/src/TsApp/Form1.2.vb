@@ -24,6 +24,7 @@ Partial Public Class Form1
     Dim PortPATO As New System.IO.Ports.SerialPort(New System.ComponentModel.Container())
     Dim polygon1List As New List(Of (name As String, X1 As Double, Y1 As Double))
     Dim buffer As String = ""
+    Dim buffer2 As String = ""
     Dim AlarmDistance As New List(Of Double)
     Dim isAlarmActive As Boolean = False
     Dim isDragging As Boolean = False

@@ -146,7 +146,7 @@ Partial Public Class Form1
         Txt_Target1Y.Text = appSettings.Target1Y
         Txt_Target2X.Text = appSettings.Target2X
         Txt_Target2Y.Text = appSettings.Target2Y
-        Txt_TargetAngle.Text = appSettings.TargetAngle
+        Txt_onTargetAngle.Text = appSettings.TargetAngle
         Txt_TargetAngle.Text = appSettings.KoteiAngle
         ' Values other than 1, 2 or 3 leave the target radio buttons as the designer set them.
         If appSettings.TargetType = 1 Then

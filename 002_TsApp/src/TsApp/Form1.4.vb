@@ -28,12 +28,8 @@ Partial Public Class Form1
                 ' バッファを行で分割
                 Dim lines = buffer.Split({vbCrLf, vbLf, vbCr}, StringSplitOptions.None)
 
-                ' 最後の行が完全なデータでない場合、その行を次回の読み取り時に保持
-                If lines.Last.EndsWith("0000") Then
-                    buffer = ""
-                Else
-                    buffer = lines.Last
-                End If
+                ' 最後の行は改行で終わっていないので、次回の読み取り時に保持
+                buffer = lines.Last
 
                 ' 完全な行を処理
                 For i As Integer = 0 To lines.Length - 2
@@ -109,21 +105,19 @@ Partial Public Class Form1
             ' Split buffer into lines
             Dim lines = buffer.Split({vbCrLf, vbLf, vbCr}, StringSplitOptions.None)
 
-            ' Retain the last incomplete line for the next read
-            buffer = If(lines.Last.EndsWith("0000"), "", lines.Last)
-            ' The last segment is retained unless it ends with "0000", as in UpdateTxt_LogTS1.
-            If lines.Last.EndsWith("0000") Then
-                buffer = ""
-            Else
-                buffer = lines.Last
-            End If
+            ' Retain the last incomplete line for the next read, as in UpdateTxt_LogTS1. It has
+            ' no line end yet, even when it ends with "0000" like a record's header.
+            buffer = lines.Last
 
             ' Process complete lines
             For i As Integer = 0 To lines.Length - 2
                 ProcessLine(lines(i))
             Next
         Catch ex As Exception
+            ' The timer would keep ticking under the modal box and stack more of them.
+            SerialTimer.Stop()
             MessageBox.Show($"An error occurred: {ex.Message}")
+            SerialTimer.Start()
         End Try
     End Sub
 
@@ -167,12 +161,15 @@ Partial Public Class Form1
         ' Invoke if called from a different thread
         If Txt_LogTS1.InvokeRequired Then
             ' From another thread this is routed to AddLogToTextBox, which also trims the log to
-            ' MaxLines. The same-thread path below appends without trimming.
+            ' MaxLines. The same-thread path below trims it the same way.
             Txt_LogTS1.Invoke(New Action(Of String)(AddressOf AddLogToTextBox), line)
             Return
         End If
 
         Txt_LogTS1.AppendText(line + Environment.NewLine)
+        If Txt_LogTS1.Lines.Length > MaxLines Then
+            Txt_LogTS1.Lines = Txt_LogTS1.Lines.Skip(Txt_LogTS1.Lines.Length - MaxLines).ToArray()
+        End If
 
         Txt_LogTS1.SelectionStart = Txt_LogTS1.Text.Length
         Txt_LogTS1.ScrollToCaret()
@@ -317,11 +314,13 @@ Partial Public Class Form1
 
             Try
                 ' Update the TextBox with the received data
-                Dim data As String = PortTS2.ReadExisting()
+                buffer2 += PortTS2.ReadExisting()
+                ' Only the lines that have ended are used; the rest waits for the next read.
+                Dim data As String = buffer2.Substring(0, buffer2.LastIndexOfAny({ChrW(13), ChrW(10)}) + 1)
+                buffer2 = buffer2.Substring(data.Length)
 
-                ' The raw chunk is used as received, with no line buffering. Val gives 0 for
-                ' non-numeric fields. A chunk with fewer than 6 fields throws, and the empty Catch
-                ' ignores it, leaving Txt_X2/Txt_Y2 unchanged.
+                ' Val gives 0 for non-numeric fields. Data with fewer than 6 fields, such as none
+                ' yet, throws, and the empty Catch ignores it, leaving Txt_X2/Txt_Y2 unchanged.
                 Txt_LogTS2.AppendText(data)
                 Txt_LogTS2.SelectionStart = Txt_LogTS2.MaxLength
                 Txt_LogTS2.ScrollToCaret()

@@ -39,7 +39,7 @@ Partial Public Class Form1
                     Dim Y As Double = SurveyX + x1rotate
                     ' Only named corners get a label. A corner connected to several segments is
                     ' added once per segment, so it gets one arrow each time.
-                    If Not Dgv_Target.Rows(Ir).Cells("角の名前").Value = "" Then
+                    If Not Name = "" Then
                         polygon1List.Add((Name, X, Y))
                     End If
 
@@ -64,7 +64,7 @@ Partial Public Class Form1
                     Dim Name As String = Dgv_Target.Rows(Ir).Cells("角の名前").Value.ToString
                     Dim X As Double = SurveyY + y1rotate
                     Dim Y As Double = SurveyX + x1rotate
-                    If Not Dgv_Target.Rows(Ir).Cells("角の名前").Value = "" Then
+                    If Not Name = "" Then
                         polygon1List.Add((Name, X, Y))
                     End If
 
@@ -80,8 +80,8 @@ Partial Public Class Form1
 
         For Each polygon1 In polygon1List
             Dim Name As String = polygon1.Item1.ToString
-            Dim X As Single = polygon1.Item2
-            Dim Y As Single = polygon1.Item3
+            Dim X As Double = polygon1.Item2
+            Dim Y As Double = polygon1.Item3
             ' AnnotationsにArrowAnnotationを追加
             Dim arrowAnnotation = New ArrowAnnotation With {.Color = ToOxyColor(textColor), .StrokeThickness = 1}
             arrowAnnotation.Text = Name

@@ -130,8 +130,8 @@ Partial Public Class Form1
         ' Lbl_idx must hold a valid row index, since CInt and Rows(idx) throw otherwise.
         Dim idx As Integer = CInt(Lbl_idx.Text)
         Dim X1, Y1, X2, Y2 As Double
-        For colNo As Integer = 1 To 2
-            ' Nothing is drawn unless cells 1 and 2 of the row parse as numbers.
+        For colNo As Integer = 1 To 4
+            ' Nothing is drawn unless cells 1 to 4, both points, of the row parse as numbers.
             If Not Double.TryParse(Dgv_Hosen.Rows(idx).Cells(colNo).Value, Distance_) Then
                 Exit Sub
             End If
@@ -281,9 +281,9 @@ Partial Public Class Form1
         ' checked boxes, and its positions need not match slot numbers. Unchecked slots keep their
         ' previous label and text.
         AlarmDistance.Clear()
-        ' Slots 1 to 4 take the first four keys; fewer than four distinct names makes ElementAt
-        ' throw.
-        For j As Integer = 0 To 3
+        ' Slots 1 to 4 take the first four keys; with fewer distinct names only that many slots
+        ' are filled.
+        For j As Integer = 0 To Math.Min(3, pointDict.Count - 1)
             Dim k = pointDict.Keys.ElementAt(j)
             Dim Alarm_Distance = GetPerpendicularDistanceToLineFromPoint(pointDict(k), startPoint, endPoint)
             Select Case j

@@ -137,14 +137,18 @@ Partial Public Class Form1
         Else
             SerialTimer.Stop()
         End If
+        ' Start adds the TS2 handler in either mode.
+        RemoveHandler PortTS2.DataReceived, AddressOf SerialPortTS2_DataReceived
         Rbt_DataReceive.Enabled = True
         Rbt_Timer.Enabled = True
         PortTS1.Close()
         PortTS2.Close()
-        ' The light is sent OFF before the port closes so it is not left lit.
+        ' The light is sent OFF before the port closes so it is not left lit, and the next alarm
+        ' sends NG again.
         If PortPATO.IsOpen() = True Then
             PortPATO.Write(Txt_PatoOFF.Text)
         End If
+        isAlarmActive = False
         PortPATO.Close()
         Btn_Mstart.Enabled = True
         Pic_NowMonitaring.Visible = False
@@ -549,7 +553,7 @@ Partial Public Class Form1
         appSettings.Target1Y = CDbl(Txt_Target1Y.Text)
         appSettings.Target2X = CDbl(Txt_Target2X.Text)
         appSettings.Target2Y = CDbl(Txt_Target2Y.Text)
-        appSettings.TargetAngle = CDbl(Txt_TargetAngle.Text)
+        appSettings.TargetAngle = CDbl(Txt_onTargetAngle.Text)
         appSettings.KoteiAngle = CDbl(Txt_TargetAngle.Text)
 
 

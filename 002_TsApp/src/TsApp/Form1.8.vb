@@ -152,7 +152,7 @@ Partial Public Class Form1
 
         '角の名前を座標/次点CSVを参照し表示
         For i = 0 To Dgv_Target.RowCount - 2
-            If Not (Dgv_Target.Rows(i).Cells("角の名前").Value = "") Then
+            If Not (Dgv_Target.Rows(i).Cells("角の名前").Value.ToString = "") Then
                 Dim TargetName As ArrowAnnotation = New ArrowAnnotation With {
                     .EndPoint = New DataPoint(Dgv_Target.Rows(i).Cells(2).Value, Dgv_Target.Rows(i).Cells(1).Value),
                     .StartPoint = New DataPoint(Dgv_Target.Rows(i).Cells(2).Value + 0.1, Dgv_Target.Rows(i).Cells(1).Value + 0.1),
@@ -180,7 +180,7 @@ Partial Public Class Form1
         Dim YVal As New List(Of Double)
         For Each row As DataGridViewRow In Dgv_Target.Rows
             ' TryParse skips the placeholder row and any text that is not a number. If no row
-            ' parses, the Min and Max calls below throw on the empty list.
+            ' parses, the axes below are taken around 0.
             If Double.TryParse(row.Cells("X").Value, X) Then
                 XVal.Add(X)
             End If
@@ -206,8 +206,8 @@ Partial Public Class Form1
                              .Position = AxisPosition.Bottom,
                              .TicklineColor = ToOxyColor(CharColor),
                              .TextColor = ToOxyColor(CharColor),
-                             .Minimum = YVal.Min() - 2,
-                             .Maximum = YVal.Max() + 2,
+                             .Minimum = YVal.DefaultIfEmpty().Min() - 2,
+                             .Maximum = YVal.DefaultIfEmpty().Max() + 2,
                              .MajorGridlineStyle = If(Chk_Memori.Checked, OxyPlot.LineStyle.Solid, OxyPlot.LineStyle.None),
                              .MajorGridlineColor = ChartColor1,
                              .MinorGridlineStyle = If(Chk_HojoMemori.Checked, OxyPlot.LineStyle.Solid, OxyPlot.LineStyle.None),
@@ -219,8 +219,8 @@ Partial Public Class Form1
                              .Position = AxisPosition.Left,
                              .TicklineColor = ToOxyColor(CharColor),
                              .TextColor = ToOxyColor(CharColor),
-                             .Minimum = XVal.Min() - 2,
-                             .Maximum = XVal.Max() + 2,
+                             .Minimum = XVal.DefaultIfEmpty().Min() - 2,
+                             .Maximum = XVal.DefaultIfEmpty().Max() + 2,
                              .MajorGridlineStyle = If(Chk_Memori.Checked, OxyPlot.LineStyle.Solid, OxyPlot.LineStyle.None),
                              .MajorGridlineColor = ChartColor1,
                              .MinorGridlineStyle = If(Chk_HojoMemori.Checked, OxyPlot.LineStyle.Solid, OxyPlot.LineStyle.None),

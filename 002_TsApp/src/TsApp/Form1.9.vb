@@ -255,18 +255,17 @@ Partial Public Class Form1
         Dim DXFFormTS_Min As Double
 
         ' Each extent gets a 10-unit margin rounded outward: a max of 123.4 gives 134 and a min of
-        ' 5.2 gives -5. With no entities the lists are empty and Max throws
-        ' InvalidOperationException, which the caller's ArgumentException handler does not catch.
-        DXFForm_Max = DXFForm.Max + 10
+        ' 5.2 gives -5. With no entities the lists are empty and the extents are taken around 0.
+        DXFForm_Max = DXFForm.DefaultIfEmpty().Max + 10
         Txt_DXFYmax.Text = Math.Ceiling(DXFForm_Max)
         appSettings.DXFYmax = Math.Ceiling(DXFForm_Max)
-        DXFFormTS_Max = DXFFormTS.Max + 10
+        DXFFormTS_Max = DXFFormTS.DefaultIfEmpty().Max + 10
         Txt_DXFXmax.Text = Math.Ceiling(DXFFormTS_Max)
         appSettings.DXFXmax = Math.Ceiling(DXFFormTS_Max)
-        DXFForm_Min = DXFForm.Min - 10
+        DXFForm_Min = DXFForm.DefaultIfEmpty().Min - 10
         Txt_DXFYmin.Text = Math.Floor(DXFForm_Min)
         appSettings.DXFYmin = Math.Floor(DXFForm_Min)
-        DXFFormTS_Min = DXFFormTS.Min - 10
+        DXFFormTS_Min = DXFFormTS.DefaultIfEmpty().Min - 10
         Txt_DXFXmin.Text = Math.Floor(DXFFormTS_Min)
         appSettings.DXFXmin = Math.Floor(DXFFormTS_Min)
 
@@ -287,14 +286,14 @@ Partial Public Class Form1
             LocalX.Add(Math.Round(y1, 3))
         Next
 
-        Txt_DXFLocalYmax.Text = Math.Ceiling(LocalY.Max + 10)
-        appSettings.DXFLocalYmax = Math.Ceiling(LocalY.Max + 10)
-        Txt_DXFLocalXmax.Text = Math.Ceiling(LocalX.Max + 10)
-        appSettings.DXFLocalXmax = Math.Ceiling(LocalX.Max + 10)
-        Txt_DXFLocalYmin.Text = Math.Floor(LocalY.Min - 10)
-        appSettings.DXFLocalYmin = Math.Floor(LocalY.Min - 10)
-        Txt_DXFLocalXmin.Text = Math.Floor(LocalX.Min - 10)
-        appSettings.DXFLocalXmin = Math.Floor(LocalX.Min - 10)
+        Txt_DXFLocalYmax.Text = Math.Ceiling(LocalY.DefaultIfEmpty().Max + 10)
+        appSettings.DXFLocalYmax = Math.Ceiling(LocalY.DefaultIfEmpty().Max + 10)
+        Txt_DXFLocalXmax.Text = Math.Ceiling(LocalX.DefaultIfEmpty().Max + 10)
+        appSettings.DXFLocalXmax = Math.Ceiling(LocalX.DefaultIfEmpty().Max + 10)
+        Txt_DXFLocalYmin.Text = Math.Floor(LocalY.DefaultIfEmpty().Min - 10)
+        appSettings.DXFLocalYmin = Math.Floor(LocalY.DefaultIfEmpty().Min - 10)
+        Txt_DXFLocalXmin.Text = Math.Floor(LocalX.DefaultIfEmpty().Min - 10)
+        appSettings.DXFLocalXmin = Math.Floor(LocalX.DefaultIfEmpty().Min - 10)
 
         '不要なリスト等を削除
         DXFForm.Clear()
@@ -430,16 +429,16 @@ Partial Public Class Form1
 
         If SerialPortName Is PortTS1 Then
             ' An empty port name makes the PortName setter throw ArgumentException, which the
-            ' Connect handlers turn into their message box. The baud text is converted to an
-            ' integer implicitly.
+            ' Connect handlers turn into their message box. Val gives 0 for an empty or
+            ' non-numeric baud text, which the BaudRate setter refuses the same way.
             SerialPortName.PortName = Cmb_PortName.Text
-            SerialPortName.BaudRate = Cmb_BaudRate.Text
+            SerialPortName.BaudRate = Val(Cmb_BaudRate.Text)
         ElseIf SerialPortName Is PortTS2 Then
             SerialPortName.PortName = Cmb_PortName2.Text
-            SerialPortName.BaudRate = Cmb_BaudRate2.Text
+            SerialPortName.BaudRate = Val(Cmb_BaudRate2.Text)
         ElseIf SerialPortName Is PortPATO Then
             SerialPortName.PortName = Cmb_PortName3.Text
-            SerialPortName.BaudRate = Cmb_BaudRate3.Text
+            SerialPortName.BaudRate = Val(Cmb_BaudRate3.Text)
         End If
 
         'シリアルポートのオープン
@@ -500,6 +499,8 @@ Partial Public Class Form1
         Try
             PortOpen(PortTS1)
         Catch ex As ArgumentException
+            ' Not connected, so the next click adds the handler again.
+            RemoveHandler PortTS1.DataReceived, AddressOf SerialPortTS1_DataReceived
             MessageBox.Show("「TS1」のCOMポート、ボーレートを設定してください。", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
@@ -515,6 +516,7 @@ Partial Public Class Form1
         Try
             PortOpen(PortTS2)
         Catch ex As ArgumentException
+            RemoveHandler PortTS2.DataReceived, AddressOf SerialPortTS2_DataReceived
             MessageBox.Show("「TS2」のCOMポート、ボーレートを設定してください。", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
@@ -545,7 +547,9 @@ Partial Public Class Form1
         Rbt_DataReceive.Enabled = True
         Rbt_Timer.Enabled = True
 
-        ' Disconnecting TS1 also closes TS2. Closing a port twice has no effect.
+        ' Disconnecting TS1 also closes TS2, and drops its handler as ClosePort2 does. Closing a
+        ' port twice has no effect.
+        RemoveHandler PortTS2.DataReceived, AddressOf SerialPortTS2_DataReceived
         PortTS1.Close()
         PortTS2.Close()
         PortTS1.Close()
@@ -560,6 +564,7 @@ Partial Public Class Form1
     '切断ポート２　OK
     Private Sub ClosePort2(sender As Object, e As EventArgs) Handles Btn_Unconnect2.Click
 
+        RemoveHandler PortTS2.DataReceived, AddressOf SerialPortTS2_DataReceived
         PortTS2.Close()
 
     End Sub
@@ -572,6 +577,7 @@ Partial Public Class Form1
             PortPATO.Write(Txt_PatoOFF.Text)
         End If
         PortPATO.Close()
+        isAlarmActive = False
 
     End Sub
 

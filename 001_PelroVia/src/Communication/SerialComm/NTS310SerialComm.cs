@@ -16,7 +16,7 @@ namespace PelroVia.Communication.SerialComm
     public class NTS310SerialComm
     {
         static byte[] EndTransferSignalByte = new byte[] { 0x04, 0x0D, 0x0A };
-        static bool _SendNextDataFlag = false;
+        static volatile bool _SendNextDataFlag = false;
 
         static SendData2MainFrmHandler sendData2MainFrmHandler;
         public static event SendData2MainFrmHandler SendData2MainFrm
@@ -97,7 +97,7 @@ namespace PelroVia.Communication.SerialComm
         {
             string backResult = SerialTransData._SerialPort.ReadLine();
             byte[] backResultByte = System.Text.Encoding.ASCII.GetBytes(backResult);
-            if (backResultByte[0] == 0x11)
+            if (backResultByte.Length > 0 && backResultByte[0] == 0x11)
             {
                 _SendNextDataFlag = true;
             }

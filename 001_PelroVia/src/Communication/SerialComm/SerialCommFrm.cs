@@ -122,8 +122,8 @@ namespace PelroVia.Communication.SerialComm
         }
 
         /// <summary>
-        /// Index 5 selects "9600" as the default. This combo is editable, so typed text must still
-        /// parse as an integer when OK is pressed.
+        /// Index 5 selects "9600" as the default. This combo is editable; typed text that does not
+        /// parse as an integer is refused when OK is pressed.
         /// </summary>
         private void SetBaudrateControl()
         {
@@ -205,8 +205,8 @@ namespace PelroVia.Communication.SerialComm
 
         /// <summary>
         /// Checks the fields in order and stops at the first empty one, showing its hint and
-        /// keeping the dialog open. The parity text must be one of the parity_map names, or the
-        /// lookup throws.
+        /// keeping the dialog open. A baud rate that is no number, or a parity text that is not
+        /// one of the parity_map names, is refused the same way.
         /// </summary>
         private void OK_Btn_Click(object sender, EventArgs e)
         {
@@ -241,9 +241,21 @@ namespace PelroVia.Communication.SerialComm
             }
 
             comParam.PortName = COMPort_cb.Text.ToString().Trim();
-            comParam.Baudrates = Int32.Parse(BaudratesComboBox.Text.ToString().Trim());
+            int baudrate;
+            if (!Int32.TryParse(BaudratesComboBox.Text.ToString().Trim(), out baudrate))
+            {
+                MessageBox.Show(PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "BaudrateNullHint", ""));
+                return;
+            }
+            comParam.Baudrates = baudrate;
 
-            // The mapped code is parsed as a byte, so "2" gives 2.
+            // The mapped code is parsed as a byte, so "2" gives 2. A name not in the list gets
+            // the same hint as an empty one.
+            if (!parity_map.ContainsKey(ParityComboBox.Text.ToString().Trim()))
+            {
+                MessageBox.Show(PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "ParityNullHint", ""));
+                return;
+            }
             comParam.Parity = byte.Parse(parity_map[ParityComboBox.Text.ToString().Trim()]);
 
             comParam.Databit = byte.Parse(DataBit_cb.Text.ToString().Trim());

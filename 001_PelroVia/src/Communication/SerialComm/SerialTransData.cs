@@ -15,8 +15,8 @@ namespace PelroVia.Communication.SerialComm
     {
         # region COM Const Define
         /// <summary>
-        /// One port shared by the whole process. Each InitSerialPort call replaces it with a new
-        /// instance.
+        /// One port shared by the whole process. Each InitSerialPort call closes it and replaces
+        /// it with a new instance.
         /// </summary>
         public static SerialPort _SerialPort = null;
         #endregion COM Const Define
@@ -79,6 +79,10 @@ namespace PelroVia.Communication.SerialComm
         /// </summary>
         private static void InitSerial(SerialParamTO comParam)
         {
+            if (_SerialPort != null)
+            {
+                _SerialPort.Close();
+            }
             _SerialPort = new SerialPort();
 
             _SerialPort.PortName = comParam.PortName;

@@ -72,11 +72,11 @@ namespace PelroVia.Communication.USBComm
             string osType = CommonUtil.DetectOS32Or64();
             if (osType.Equals("32"))
             {
-                WriteData2USB_32(3, closeStr, bufferNum, 1000);
+                WriteData2USB_32(3, closeStr, closeStr.Length, 1000);
             }
             if (osType.Equals("64"))
             {
-                WriteData2USB_64(3, closeStr, bufferNum, 1000);
+                WriteData2USB_64(3, closeStr, closeStr.Length, 1000);
             }
         }
 
@@ -90,7 +90,7 @@ namespace PelroVia.Communication.USBComm
             while (true)
             {
                 string sendStr = "11";//send command to DL2003
-                WriteData2USB(3, sendStr, bufferNum, 1000);//send order to hardware
+                WriteData2USB(3, sendStr, sendStr.Length, 1000);//send order to hardware
                 Thread.Sleep(200);
                 // The marshaller sizes the native receive buffer from this capacity.
                 StringBuilder recedata = new StringBuilder(bufferNum + 1);//receive data

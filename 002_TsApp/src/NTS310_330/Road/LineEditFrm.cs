@@ -247,6 +247,9 @@ namespace NTS310_330.Road
                         // only one would make the table (sent on OK) and the list drift apart.
                         DeleteAHalItemFromList(uid);
                         halDataTable.Rows.Remove(currentHorDataRow);
+                        // As after a clear, the removed row must not stay selected for Update or
+                        // Delete.
+                        currentHorDataRow = null;
                     }
                     else
                     {
@@ -590,6 +593,7 @@ namespace NTS310_330.Road
                     // list, while the grid shows the table.
                     DeleteAVclItemFromList(uid);
                     vclDataTable.Rows.Remove(currentVclDataRow);
+                    currentVclDataRow = null;
                 }
             }
             else
