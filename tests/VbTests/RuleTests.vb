@@ -138,6 +138,7 @@ Public Class RuleTests
     Public Sub DistanceToTheAlignmentLineAgainstTheThreshold()
         Assert.Equal(Math.Sqrt(2), Form1.GetPerpendicularDistanceToLineFromPoint(New PointF(2, 0), New PointF(0, 0), New PointF(2, 2)), 5)
         Assert.Equal(3.0, Form1.GetPerpendicularDistanceToLineFromPoint(New PointF(1, 3), New PointF(0, 0), New PointF(5, 0)), 5)
+        Assert.Equal(2.0, Form1.GetPerpendicularDistanceToLineFromPoint(New PointF(3, 5), New PointF(1, 0), New PointF(1, 10)), 5)
         f.Rbt_Nup.Checked = True
         SetField("OpenLoad_flag", 1)
         f.Txt_Kikakuchi.Text = "0.05"
@@ -147,14 +148,16 @@ Public Class RuleTests
         Assert.Equal(Color.LightGreen, f.Txt_Distance1.BackColor)
         f.Txt_Distance4.Text = "1.000"
         Assert.Equal(Color.LightPink, f.Txt_Distance4.BackColor)
-        ' An outline row with an empty corner name gets no label.
+        ' An outline row with an empty corner name gets no label, and one checked before an empty
+        ' row draws nothing.
         Dim target = f.Dgv_Target
         For Each h In {"次点と結線", "X", "Y", "線太さ", "色", "角の名前"}
             target.Columns.Add(h, h)
         Next
         target.Rows.Add(True, "3", "0", "1", "#FF0000", DBNull.Value)
         target.Rows.Add(True, "5", "10", "1", "#FF0000", "B")
-        target.Rows.Add(False, "0", "0", "1", "#FF0000", "A")
+        target.Rows.Add(True, "0", "0", "1", "#FF0000", "A")
+        target.Rows.Add(False, "", "", "", "", "")
         f.Txt_Target1X.Text = "0"
         f.Txt_Target1Y.Text = "0"
         Run("MonitorPlotTargetSeries", New OxyPlot.PlotModel(), 0.0, 0.0, 0.0)

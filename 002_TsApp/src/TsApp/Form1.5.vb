@@ -13,9 +13,10 @@ Partial Public Class Form1
         polygon1List.Clear() '角の名前の配列クリア
 
         ' Each connected row draws a segment to the next row (Ir + 1), so the loop stops one
-        ' short. The last row is read only as an endpoint and never starts a segment itself.
+        ' short. The last row is read only as an endpoint and never starts a segment itself, and a
+        ' next row without numbers, such as an empty one, ends no segment.
         For Ir As Integer = 0 To Dgv_Target.RowCount - 2
-            If Dgv_Target.Rows(Ir).Cells("次点と結線").Value = True Then
+            If Dgv_Target.Rows(Ir).Cells("次点と結線").Value = True AndAlso IsNumeric(Dgv_Target.Rows(Ir + 1).Cells("X").Value) AndAlso IsNumeric(Dgv_Target.Rows(Ir + 1).Cells("Y").Value) Then
                 Dim lineseries1 As LineSeries = New LineSeries With {.Color = ToOxyColor(ColorTranslator.FromHtml(Dgv_Target.Rows(Ir).Cells("色").Value.ToString)), .StrokeThickness = Dgv_Target.Rows(Ir).Cells("線太さ").Value, .LineStyle = LineStyle.Solid}
                 If Rbt_Nup.Checked = True Then
                     '座標回転 (X, Y, Z) -> (X * cosθ - Y * sinθ, X * sinθ + Y * cosθ) 

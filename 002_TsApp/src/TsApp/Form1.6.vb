@@ -336,7 +336,8 @@ Partial Public Class Form1
         ' Finds the foot of the perpendicular on line AB written as m*x - y + c = 0. Here m is the
         ' slope of AB (held in slopePerpendicular) and dx = -1 is the y coefficient. Example:
         ' A=(0,0), B=(2,2) and point (2,0) give foot (1,1) and distance 1.414. If A and B share an
-        ' X, the slope is infinite and the result is NaN.
+        ' X, the slope is infinite, so the distance is the difference in X.
+        If pointB.X = pointA.X Then Return Math.Abs(point.X - pointA.X)
         Dim slopeAB As Double = (pointB.Y - pointA.Y) / (pointB.X - pointA.X) ' 直線ABの傾き
         Dim slopePerpendicular As Double = slopeAB
         Dim dx As Double = -1

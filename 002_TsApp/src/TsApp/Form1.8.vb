@@ -86,8 +86,9 @@ Partial Public Class Form1
     Private Sub TargetSeries(PlotModelName As PlotModel)
         PlotModelName.Series.Clear()  'グラフのプロットをクリア
 
-        ' RowCount - 2 leaves out the last grid row, the new-row placeholder. Row i + 1 is still
-        ' read, so a check on the last data row has no real next point.
+        ' RowCount - 2 leaves out the last grid row, which has no next point. A checked row whose
+        ' next row has no numbers throws InvalidCastException, which the checkbox handler takes
+        ' as "no next point" to undo the tick.
         For i = 0 To Dgv_Target.RowCount - 2
             If Dgv_Target.Rows(i).Cells(0).Value = True Then
                 Dim series = New LineSeries() With {
