@@ -203,13 +203,5 @@ Public Class App_Settings
         ' 更新したデータを保存
         existingSettings.SaveToXml(filePath)
     End Sub
-
-    Private Shared Function GetDefault(type As Type) As Object
-        If type.IsValueType Then
-            Return Activator.CreateInstance(type)
-        Else
-            Return Nothing
-        End If
-    End Function
 End Class
 End Namespace

@@ -161,18 +161,12 @@ Partial Public Class Form1
         ' Invoke if called from a different thread
         If Txt_LogTS1.InvokeRequired Then
             ' From another thread this is routed to AddLogToTextBox, which also trims the log to
-            ' MaxLines. The same-thread path below trims it the same way.
+            ' MaxLines. The same-thread path below calls it directly.
             Txt_LogTS1.Invoke(New Action(Of String)(AddressOf AddLogToTextBox), line)
             Return
         End If
 
-        Txt_LogTS1.AppendText(line + Environment.NewLine)
-        If Txt_LogTS1.Lines.Length > MaxLines Then
-            Txt_LogTS1.Lines = Txt_LogTS1.Lines.Skip(Txt_LogTS1.Lines.Length - MaxLines).ToArray()
-        End If
-
-        Txt_LogTS1.SelectionStart = Txt_LogTS1.Text.Length
-        Txt_LogTS1.ScrollToCaret()
+        AddLogToTextBox(line)
     End Sub
 
     ' North Up values
