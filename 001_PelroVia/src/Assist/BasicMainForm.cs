@@ -37,7 +37,7 @@ namespace PelroVia.Assist
         /// </summary>
         public void SetControls()
         {
-            string appName = PelroVia.Assist.Config.AppTag + " " + PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "AppName", "none");
+            string appName = Config.AppTag + " " + Config.LanguageMap.GetValue("AppName", "none");
             this.Text = appName;
 
             SetMenuBarModule(menuItems);
@@ -56,11 +56,11 @@ namespace PelroVia.Assist
                     if (o is ToolStripMenuItem)
                     {
                         ToolStripMenuItem mi_item = o as ToolStripMenuItem;
-                        mi_item.Text = Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, mi_item.Name, "none");
+                        mi_item.Text = Config.LanguageMap.GetValue(mi_item.Name, "none");
 
                         // An item absent from module_map defaults to "false" and is hidden, so
                         // every menu shown must be listed there.
-                        string menu_visible = Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.module_map, mi_item.Name, "false");
+                        string menu_visible = Config.module_map.GetValue(mi_item.Name, "false");
                         // Only the exact, case-sensitive "false" hides an item. This code never
                         // sets Visible back to true.
                         if (menu_visible.Equals("false"))
@@ -88,19 +88,19 @@ namespace PelroVia.Assist
         /// </summary>
         protected void SetupUSBDriver()
         {
-            string hintTag = PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "OneSetupHint", null);
-            string importWorkHint = PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "ImportHint", null);
-            DialogResult dr = MessageBox.Show(hintTag, importWorkHint, MessageBoxButtons.OKCancel);
+            string oneSetupHint = Config.LanguageMap.GetValue("OneSetupHint", null);
+            string importWorkHint = Config.LanguageMap.GetValue("ImportHint", null);
+            DialogResult dr = MessageBox.Show(oneSetupHint, importWorkHint, MessageBoxButtons.OKCancel);
             if (dr == DialogResult.OK)
             {
-                string captionHint = PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "CaptionHint", null);
-                string step1Hint = PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "Step1Hint", null);
-                string step2Hint = PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "Step2Hint", null);
-                string step3Hint = PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "Step3Hint", null);
-                string step4Hint = PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "Step4Hint", null);
-                string setupErrorHint = PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "SetupErrorHint", null);
-                string setupErrorHint1 = PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "SetupErrorHint1", null);
-                string setupErrorHint2 = PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "SetupErrorHint2", null);
+                string captionHint = Config.LanguageMap.GetValue("CaptionHint", null);
+                string step1Hint = Config.LanguageMap.GetValue("Step1Hint", null);
+                string step2Hint = Config.LanguageMap.GetValue("Step2Hint", null);
+                string step3Hint = Config.LanguageMap.GetValue("Step3Hint", null);
+                string step4Hint = Config.LanguageMap.GetValue("Step4Hint", null);
+                string setupErrorHint = Config.LanguageMap.GetValue("SetupErrorHint", null);
+                string setupErrorHint1 = Config.LanguageMap.GetValue("SetupErrorHint1", null);
+                string setupErrorHint2 = Config.LanguageMap.GetValue("SetupErrorHint2", null);
                 MessageBox.Show(captionHint + "\n" + step1Hint + "\n" + step2Hint + "\n" + step3Hint + "\n" + step4Hint +
                     "\n\n" + setupErrorHint + "\n" + setupErrorHint1 + "\n" + setupErrorHint2, importWorkHint);
 
@@ -123,14 +123,14 @@ namespace PelroVia.Assist
         /// Last accepted serial settings. It stays null until the dialog first returns OK, and it
         /// is passed back in so the port and baud rate are preselected.
         /// </summary>
-        protected PelroVia.Communication.SerialComm.SerialParamTO comParam;
+        protected SerialParamTO comParam;
 
         /// <summary>
         /// Only OK replaces comParam. Cancel keeps the previous settings.
         /// </summary>
         protected void ShowSerialFrm()
         {
-            PelroVia.Communication.SerialComm.SerialCommFrm frm = new SerialCommFrm(comParam);
+            SerialCommFrm frm = new SerialCommFrm(comParam);
             frm.ShowDialog();
             if (frm.DialogResult == DialogResult.OK)
             {
@@ -153,14 +153,14 @@ namespace PelroVia.Assist
         protected void Language(object sender, EventArgs e)
         {
             // The dialog refreshes this form through SetControls when the language changes.
-            LanguageFrm dataselectFrm = new LanguageFrm(this, Config.CurrentLangVO.AppLangID);
-            dataselectFrm.ShowDialog();
+            LanguageFrm languageFrm = new LanguageFrm(this, Config.CurrentLangVO.AppLangID);
+            languageFrm.ShowDialog();
         }
 
         protected void Exit(object sender, EventArgs e)
         {
-            if (MessageBox.Show(Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "ExitAppHint", "none"),
-                Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "Hint", "none"), MessageBoxButtons.YesNo, MessageBoxIcon.Question) == DialogResult.Yes)
+            if (MessageBox.Show(Config.LanguageMap.GetValue("ExitAppHint", "none"),
+                Config.LanguageMap.GetValue("Hint", "none"), MessageBoxButtons.YesNo, MessageBoxIcon.Question) == DialogResult.Yes)
             {
                 // Ends the message loop on this thread. The closing prompt below is a separate
                 // Yes/No path.
@@ -173,7 +173,7 @@ namespace PelroVia.Assist
         /// </summary>
         private void MainFrm_Closing(object sender, System.ComponentModel.CancelEventArgs e)
         {
-            if (MessageBox.Show(Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "ExitAppHint", "none"), Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "Hint", "none"),
+            if (MessageBox.Show(Config.LanguageMap.GetValue("ExitAppHint", "none"), Config.LanguageMap.GetValue("Hint", "none"),
                 MessageBoxButtons.OKCancel, MessageBoxIcon.Question) == DialogResult.Cancel)
             {
                 e.Cancel = true;

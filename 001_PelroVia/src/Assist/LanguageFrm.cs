@@ -23,8 +23,8 @@ namespace PelroVia.Assist
         /// These are read when the form is built, so they show the language active before any
         /// switch.
         /// </summary>
-        private string ChooseALangTag = PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "ChooseALangTag", "");
-        private string HintTag = PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "HintTag", "");
+        private string ChooseALangTag = Config.LanguageMap.GetValue("ChooseALangTag", "");
+        private string HintTag = Config.LanguageMap.GetValue("HintTag", "");
 
         public string currentSelectedLang;
 
@@ -56,12 +56,12 @@ namespace PelroVia.Assist
         /// </summary>
         private void SetLanguage()
         {
-            this.Text = Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, this.Name, "");
+            this.Text = Config.LanguageMap.GetValue(this.Name, "");
             System.Windows.Forms.Control.ControlCollection controlCollection = this.Controls;
 
             foreach (Control control in controlCollection)
             {
-                control.Text = Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, control.Name, "");
+                control.Text = Config.LanguageMap.GetValue(control.Name, "");
             }
         }
 
@@ -72,7 +72,7 @@ namespace PelroVia.Assist
         private List<string> GetAllLanguageName()
         {
             List<string> allLanguages = new List<string>();
-            Dictionary<string, LangConfigVO>.KeyCollection languageCol = PelroVia.Assist.Config.LanguageConfig.Keys;
+            Dictionary<string, LangConfigVO>.KeyCollection languageCol = Config.LanguageConfig.Keys;
             foreach (string k in languageCol)
             {
                 allLanguages.Add(k);
@@ -94,14 +94,14 @@ namespace PelroVia.Assist
             else
             {
                 currentSelectedLang = this.Language_CB.Text;
-                PelroVia.Assist.Config.CurrentLangVO = PelroVia.Assist.Config.LanguageConfig[currentSelectedLang];
-                string xmlPath = PelroVia.Assist.Config.CurrentLangVO.LangXmlPath;
-                PelroVia.Assist.Config.LanguageMap.Clear();
-                PelroVia.Assist.Config.LoadLanguageXML(xmlPath);
+                Config.CurrentLangVO = Config.LanguageConfig[currentSelectedLang];
+                string xmlPath = Config.CurrentLangVO.LangXmlPath;
+                Config.LanguageMap.Clear();
+                Config.LoadLanguageXML(xmlPath);
                 mainFrm.SetControls();
 
                 // 写入配置文件Lang.txt文件
-                PelroVia.Assist.Config.WriteLangTxt();
+                Config.WriteLangTxt();
 
                 this.DialogResult = DialogResult.OK;
                 this.Close();

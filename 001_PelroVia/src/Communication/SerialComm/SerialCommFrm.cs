@@ -79,16 +79,16 @@ namespace PelroVia.Communication.SerialComm
         /// </summary>
         private void InitControlsLabelLanguage()
         {
-            this.Text = PelroVia.Utils.ExtendClass.GetValue<string, string>(Config.LanguageMap, "SerialCommFrm", "none");
+            this.Text = Config.LanguageMap.GetValue("SerialCommFrm", "none");
 
-            this.PortLabel.Text = Utils.ExtendClass.GetValue<string, string>(Config.LanguageMap, "Port_Label", "none");
-            this.BaudratesLabel.Text = Utils.ExtendClass.GetValue<string, string>(Config.LanguageMap, "Baudrates_Label", "none");
-            this.DataBitLabel.Text = Utils.ExtendClass.GetValue<string, string>(Config.LanguageMap, "DataBit_Label", "none");
-            this.StopBitLabel.Text = Utils.ExtendClass.GetValue<string, string>(Config.LanguageMap, "StopBit_Label", "none");
-            this.ParityLabel.Text = Utils.ExtendClass.GetValue<string, string>(Config.LanguageMap, "Parity_Label", "none");
+            this.PortLabel.Text = Config.LanguageMap.GetValue("Port_Label", "none");
+            this.BaudratesLabel.Text = Config.LanguageMap.GetValue("Baudrates_Label", "none");
+            this.DataBitLabel.Text = Config.LanguageMap.GetValue("DataBit_Label", "none");
+            this.StopBitLabel.Text = Config.LanguageMap.GetValue("StopBit_Label", "none");
+            this.ParityLabel.Text = Config.LanguageMap.GetValue("Parity_Label", "none");
 
-            this.OK_Btn.Text = Utils.ExtendClass.GetValue<string, string>(Config.LanguageMap, "OK_Btn", "none");
-            this.Cancel_Btn.Text = Utils.ExtendClass.GetValue<string, string>(Config.LanguageMap, "Cancel_Btn", "none");
+            this.OK_Btn.Text = Config.LanguageMap.GetValue("OK_Btn", "none");
+            this.Cancel_Btn.Text = Config.LanguageMap.GetValue("Cancel_Btn", "none");
         }
 
         private void InitControlsValue()
@@ -156,15 +156,13 @@ namespace PelroVia.Communication.SerialComm
             parity_map = new Dictionary<string, string>();
 
             string[] parities = null;
-            string parityTag = PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "Parity_ComboBox", "");
-            string parityRealations = parityTag;
+            string parityTag = Config.LanguageMap.GetValue("Parity_ComboBox", "");
             // 无:0;奇:1;偶:2
-            string[] secs = parityRealations.Split(';');
+            string[] secs = parityTag.Split(';');
             List<string> items = new List<string>();
             foreach (string sec in secs)
             {
-                string si = sec;
-                string[] ns = si.Split(':');
+                string[] ns = sec.Split(':');
                 items.Add(ns[0]);
                 parity_map.Add(ns[0], ns[1]);
             }
@@ -213,53 +211,53 @@ namespace PelroVia.Communication.SerialComm
             comParam = new SerialParamTO();
             if (StringUtil.IsStringEmpty(COMPort_cb.Text))
             {
-                MessageBox.Show(PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "PortNullHint", ""));
+                MessageBox.Show(Config.LanguageMap.GetValue("PortNullHint", ""));
                 return;
             }
 
             if (StringUtil.IsStringEmpty(BaudratesComboBox.Text))
             {
-                MessageBox.Show(PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "BaudrateNullHint", ""));
+                MessageBox.Show(Config.LanguageMap.GetValue("BaudrateNullHint", ""));
                 return;
             }
 
             if (StringUtil.IsStringEmpty(DataBit_cb.Text))
             {
-                MessageBox.Show(PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "DataBitNullHint", ""));
+                MessageBox.Show(Config.LanguageMap.GetValue("DataBitNullHint", ""));
                 return;
             }
 
             if (StringUtil.IsStringEmpty(ParityComboBox.Text))
             {
-                MessageBox.Show(PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "ParityNullHint", ""));
+                MessageBox.Show(Config.LanguageMap.GetValue("ParityNullHint", ""));
                 return;
             }
             if (StringUtil.IsStringEmpty(StopBit_cb.Text))
             {
-                MessageBox.Show(PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "StopBitNullHint", ""));
+                MessageBox.Show(Config.LanguageMap.GetValue("StopBitNullHint", ""));
                 return;
             }
 
-            comParam.PortName = COMPort_cb.Text.ToString().Trim();
+            comParam.PortName = COMPort_cb.Text.Trim();
             int baudrate;
-            if (!Int32.TryParse(BaudratesComboBox.Text.ToString().Trim(), out baudrate))
+            if (!Int32.TryParse(BaudratesComboBox.Text.Trim(), out baudrate))
             {
-                MessageBox.Show(PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "BaudrateNullHint", ""));
+                MessageBox.Show(Config.LanguageMap.GetValue("BaudrateNullHint", ""));
                 return;
             }
             comParam.Baudrates = baudrate;
 
             // The mapped code is parsed as a byte, so "2" gives 2. A name not in the list gets
             // the same hint as an empty one.
-            if (!parity_map.ContainsKey(ParityComboBox.Text.ToString().Trim()))
+            if (!parity_map.ContainsKey(ParityComboBox.Text.Trim()))
             {
-                MessageBox.Show(PelroVia.Utils.ExtendClass.GetValue<string, string>(PelroVia.Assist.Config.LanguageMap, "ParityNullHint", ""));
+                MessageBox.Show(Config.LanguageMap.GetValue("ParityNullHint", ""));
                 return;
             }
-            comParam.Parity = byte.Parse(parity_map[ParityComboBox.Text.ToString().Trim()]);
+            comParam.Parity = byte.Parse(parity_map[ParityComboBox.Text.Trim()]);
 
-            comParam.Databit = byte.Parse(DataBit_cb.Text.ToString().Trim());
-            comParam.Stopbit = byte.Parse(StopBit_cb.Text.ToString().Trim());
+            comParam.Databit = byte.Parse(DataBit_cb.Text.Trim());
+            comParam.Stopbit = byte.Parse(StopBit_cb.Text.Trim());
 
             this.DialogResult = DialogResult.OK;
             this.Close();
