@@ -28,12 +28,12 @@ namespace PelroVia.Utils
             ObjectQuery query = new ObjectQuery("select AddressWidth from Win32_Processor");
             ManagementObjectSearcher ms = new ManagementObjectSearcher(scope, query);
             ManagementObjectCollection moc = ms.Get();
-            string normalizeSN = null;
+            string addressWidth = null;
             foreach (ManagementObject o in moc)
             {
-                normalizeSN = o["AddressWidth"].ToString();
+                addressWidth = o["AddressWidth"].ToString();
             }
-            return normalizeSN;
+            return addressWidth;
         }
 
         /// <summary>
@@ -57,28 +57,28 @@ namespace PelroVia.Utils
             //获取月
             int month = dt.Month;
             string monthStr = month.ToString();
-            if (Int32.Parse(monthStr) < 10)
+            if (month < 10)
             {
                 monthStr = "0" + monthStr;
             }
             //获取日
             int day = dt.Day;
             string dayStr = day.ToString();
-            if (Int32.Parse(dayStr) < 10)
+            if (day < 10)
             {
                 dayStr = "0" + dayStr;
             }
             //获取时
             int hour = dt.Hour;
             string hourStr = hour.ToString();
-            if (Int32.Parse(hourStr) < 10)
+            if (hour < 10)
             {
                 hourStr = "0" + hourStr;
             }
             //获取分
             int minute = dt.Minute;
             string minuteStr = minute.ToString();
-            if (Int32.Parse(minuteStr) < 10)
+            if (minute < 10)
             {
                 minuteStr = "0" + minuteStr;
             }
@@ -88,11 +88,11 @@ namespace PelroVia.Utils
             //获取毫秒
             int millisecond = dt.Millisecond;
             string millisecondStr = millisecond.ToString();
-            string strD = yearStr.ToString()
-                + monthStr.ToString()
-                + dayStr.ToString()
-                + hourStr.ToString()
-                + minuteStr.ToString()
+            string strD = yearStr
+                + monthStr
+                + dayStr
+                + hourStr
+                + minuteStr
                 + secondStr
                 + millisecondStr;
             return strD;
@@ -327,7 +327,6 @@ namespace PelroVia.Utils
             //rootTagName should be noted
             List<object> objList = new List<object>();
             Type type = Type.GetType(className);
-            PropertyInfo[] pis = type.GetProperties();
             try
             {
                 XmlDocument xmlDoc = new XmlDocument();
@@ -352,9 +351,7 @@ namespace PelroVia.Utils
                             attrName = xa.Name;
                             attrValue = xa.Value;
                             
-                            PropertyInfo propertyInfo = type.GetProperty(attrName);
-
-                            type.GetProperty(propertyInfo.Name).SetValue(orm, attrValue, null);
+                            type.GetProperty(attrName).SetValue(orm, attrValue, null);
                         }
                         objList.Add(orm);
                     }
@@ -376,7 +373,6 @@ namespace PelroVia.Utils
             //rootTagName should be noted
             SortedDictionary<string, object> objMap = new SortedDictionary<string, object>();
             Type type = Type.GetType(className);
-            PropertyInfo[] pis = type.GetProperties();
             try
             {
                 XmlDocument xmlDoc = new XmlDocument();
@@ -398,8 +394,7 @@ namespace PelroVia.Utils
                             xa = (XmlAttribute)attributeCollection.Item(i);
                             attrName = xa.Name;
                             attrValue = xa.Value;
-                            PropertyInfo propertyInfo = type.GetProperty(attrName);
-                            type.GetProperty(propertyInfo.Name).SetValue(orm, attrValue, null);
+                            type.GetProperty(attrName).SetValue(orm, attrValue, null);
                             if (attrName.Trim().ToLower().Equals("id"))
                             {
                                 idValue = attrValue;

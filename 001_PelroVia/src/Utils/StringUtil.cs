@@ -95,16 +95,16 @@ namespace PelroVia.Utils
         /// </summary>
         public static bool IsStringSame(string str1,string str2)
         {
-            bool isEmpty = StringUtil.IsStringEmpty(str1);
-            bool _isEmpty = StringUtil.IsStringEmpty(str2);
-            if (isEmpty)
+            bool isEmpty1 = StringUtil.IsStringEmpty(str1);
+            bool isEmpty2 = StringUtil.IsStringEmpty(str2);
+            if (isEmpty1)
             {
-                if (_isEmpty)
+                if (isEmpty2)
                     return false;
             }
             else
             {
-                if (!_isEmpty)
+                if (!isEmpty2)
                 {
                     if (str1.ToLower().Equals(str2.ToLower()))
                         return true;
