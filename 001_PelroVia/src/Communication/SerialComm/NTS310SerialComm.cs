@@ -88,7 +88,7 @@ namespace PelroVia.Communication.SerialComm
             // After the last line, it pauses, sends EOT CR LF, closes the port and detaches the
             // receive handler. A null list returns before any of this, so the port stays open.
             Thread.Sleep(450);
-            SerialTransData._SerialPort.Write(EndTransferSignalByte, 0, 3);
+            SerialTransData._SerialPort.Write(EndTransferSignalByte, 0, EndTransferSignalByte.Length);
             SerialTransData._SerialPort.Close();
             SerialTransData.SetReceiveDataHandle(null);
         }

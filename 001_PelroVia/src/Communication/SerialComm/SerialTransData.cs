@@ -95,8 +95,7 @@ namespace PelroVia.Communication.SerialComm
 
             if (_ReceiveDataHandle != null)
             {
-                _SerialPort.DataReceived +=
-                    new System.IO.Ports.SerialDataReceivedEventHandler(_ReceiveDataHandle.Invoke);
+                _SerialPort.DataReceived += _ReceiveDataHandle;
             }
         }
         #endregion Init COM Args       
@@ -116,23 +115,23 @@ namespace PelroVia.Communication.SerialComm
             char[] chars = str.ToCharArray();
             foreach (char ch in chars)
             {
-                byte nub = Convert.ToByte(ch);
+                byte code = Convert.ToByte(ch);
 
-                switch (nub)
+                switch (code)
                 {
-                    case (byte)(char)13:
+                    case 13:
                         break;
-                    case (byte)(char)10:
+                    case 10:
                         break;
                     default:
-                        if (nub <= (byte)31)
+                        if (code <= 31)
                         {
                             continue;
                         }
                         break;
                 }
 
-                sbuilder.Append(Convert.ToChar(nub));
+                sbuilder.Append(Convert.ToChar(code));
             }
 
             return sbuilder.ToString();

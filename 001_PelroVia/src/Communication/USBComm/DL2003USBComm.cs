@@ -94,8 +94,8 @@ namespace PelroVia.Communication.USBComm
                 Thread.Sleep(200);
                 // The marshaller sizes the native receive buffer from this capacity.
                 StringBuilder recedata = new StringBuilder(bufferNum + 1);//receive data
-                int flag = ReadDataFromUSB(2, recedata,bufferNum, -1);
-                if(flag==-1)
+                int readResult = ReadDataFromUSB(2, recedata,bufferNum, -1);
+                if(readResult==-1)
                 {
                     MessageBox.Show(Config.LanguageMap["USBCommError"]);
                     this.CloseUSBComm();
