@@ -72,7 +72,7 @@ namespace NTSApp
         {
             // Offers to save unsaved edits first. Answering No discards them once the new file
             // loads.
-            if (richTextBox.Modified && MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NewContentHint", ""),Config.LanguageMap.GetValue<string, string>("Hint", ""), MessageBoxButtons.YesNo, MessageBoxIcon.Information)
+            if (richTextBox.Modified && MessageBox.Show(Config.LanguageMap.GetValue("NewContentHint", ""),Config.LanguageMap.GetValue("Hint", ""), MessageBoxButtons.YesNo, MessageBoxIcon.Information)
                     == DialogResult.Yes)
             {
                 SaveMenuItem_Click(sender, e);
@@ -87,7 +87,7 @@ namespace NTSApp
             }
             else
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("OpenErrorHint", ""));
+                MessageBox.Show(Config.LanguageMap.GetValue("OpenErrorHint", ""));
             }
 
             //运行时文本框不可修改
@@ -143,7 +143,7 @@ namespace NTSApp
             }
             else
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("FileUsedError", ""));
+                MessageBox.Show(Config.LanguageMap.GetValue("FileUsedError", ""));
             }
             #endregion
         }
@@ -177,7 +177,7 @@ namespace NTSApp
             // land as strings. Rows may have different lengths.
             List<string[]> dataList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n", ',');
 
-            string saveFilePath = CommonUtil.SaveFileDlg(Config.LanguageMap.GetValue<string, string>("XlsFormat", ""));
+            string saveFilePath = CommonUtil.SaveFileDlg(Config.LanguageMap.GetValue("XlsFormat", ""));
             if (!StringUtil.IsStringEmpty(saveFilePath))
             {
                 // HSSFWorkbook writes the binary .xls format.
@@ -226,7 +226,7 @@ namespace NTSApp
         void MainFrm_Closing(object sender, CancelEventArgs e)
         {
             // Cancel keeps the form open by setting e.Cancel; OK lets it close.
-            if (MessageBox.Show(Config.LanguageMap.GetValue<string, string>("ExitAppHint","none"), Config.LanguageMap.GetValue<string, string>("Hint","none"), MessageBoxButtons.OKCancel, MessageBoxIcon.Question) ==
+            if (MessageBox.Show(Config.LanguageMap.GetValue("ExitAppHint","none"), Config.LanguageMap.GetValue("Hint","none"), MessageBoxButtons.OKCancel, MessageBoxIcon.Question) ==
                       DialogResult.Cancel)
             {
                 e.Cancel = true;
@@ -283,11 +283,11 @@ namespace NTSApp
                 }
                 if (comParam == null)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SetSerialParamHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("SetSerialParamHint", "none"));
                     return;
                 }
 
-                if (MessageBox.Show(Config.LanguageMap.GetValue<string, string>("ExecuteSerialHint1", "none"), Config.LanguageMap.GetValue<string, string>("Hint", "none"), MessageBoxButtons.OKCancel) == DialogResult.OK)
+                if (MessageBox.Show(Config.LanguageMap.GetValue("ExecuteSerialHint1", "none"), Config.LanguageMap.GetValue("Hint", "none"), MessageBoxButtons.OKCancel) == DialogResult.OK)
                 {
                     richTextBox.Clear();
 
@@ -305,7 +305,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SerialCommError", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("SerialCommError", "none"));
             }
         }
         /// <summary>
@@ -334,7 +334,7 @@ namespace NTSApp
                 List<string> dataList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 if (dataList == null || dataList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoDataInWinHint", "none"));
                     return;
                 }
                 //程口使用的参数
@@ -344,11 +344,11 @@ namespace NTSApp
                 }
                 if (comParam == null)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SetSerialParamHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("SetSerialParamHint", "none"));
                     return;
                 }
 
-                if (MessageBox.Show(Config.LanguageMap.GetValue<string, string>("ExecuteSerialHint2", "none"), Config.LanguageMap.GetValue<string, string>("Hint", "none"), MessageBoxButtons.OKCancel) == DialogResult.OK)
+                if (MessageBox.Show(Config.LanguageMap.GetValue("ExecuteSerialHint2", "none"), Config.LanguageMap.GetValue("Hint", "none"), MessageBoxButtons.OKCancel) == DialogResult.OK)
                 {
                     // The reply handler is set and the port opened before SendDataList is assigned
                     // and SendDataRTS is called. All four upload handlers use this same order.
@@ -365,7 +365,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SerialCommError", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("SerialCommError", "none"));
             }
         }
         /// <summary>
@@ -408,7 +408,7 @@ namespace NTSApp
                 List<string> dataList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 if (dataList == null || dataList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoDataInWinHint", "none"));
                     return;
                 }
                 //程口使用的参数
@@ -418,11 +418,11 @@ namespace NTSApp
                 }
                 if (comParam == null)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SetSerialParamHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("SetSerialParamHint", "none"));
                     return;
                 }
 
-                if (MessageBox.Show(Config.LanguageMap.GetValue<string, string>("ExecuteSerialHint2", "none"), Config.LanguageMap.GetValue<string, string>("Hint", "none"), MessageBoxButtons.OKCancel) == DialogResult.OK)
+                if (MessageBox.Show(Config.LanguageMap.GetValue("ExecuteSerialHint2", "none"), Config.LanguageMap.GetValue("Hint", "none"), MessageBoxButtons.OKCancel) == DialogResult.OK)
                 {
                     SerialTransData.SetReceiveDataHandle(NTS310SerialComm.ReceiveBackDataNTS310Handle);
                     SerialTransData.InitSerialPort(comParam);
@@ -437,7 +437,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SerialCommError", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("SerialCommError", "none"));
             }
         }
         /// <summary>
@@ -475,7 +475,7 @@ namespace NTSApp
                 List<string> dataList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 if (dataList == null || dataList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoDataInWinHint", "none"));
                     return;
                 }
                 //程口使用的参数
@@ -485,11 +485,11 @@ namespace NTSApp
                 }
                 if (comParam == null)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SetSerialParamHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("SetSerialParamHint", "none"));
                     return;
                 }
 
-                if (MessageBox.Show(Config.LanguageMap.GetValue<string, string>("ExecuteSerialHint2", "none"), Config.LanguageMap.GetValue<string, string>("Hint", "none"), MessageBoxButtons.OKCancel) == DialogResult.OK)
+                if (MessageBox.Show(Config.LanguageMap.GetValue("ExecuteSerialHint2", "none"), Config.LanguageMap.GetValue("Hint", "none"), MessageBoxButtons.OKCancel) == DialogResult.OK)
                 {
                     SerialTransData.SetReceiveDataHandle(NTS310SerialComm.ReceiveBackDataNTS310Handle);
                     SerialTransData.InitSerialPort(comParam);
@@ -504,7 +504,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SerialCommError", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("SerialCommError", "none"));
             }
         }
         /// <summary>
@@ -519,7 +519,7 @@ namespace NTSApp
                 List<string> dataList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 if (dataList == null || dataList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoDataInWinHint", "none"));
                     return;
                 }
                 //程口使用的参数
@@ -529,11 +529,11 @@ namespace NTSApp
                 }
                 if (comParam == null)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SetSerialParamHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("SetSerialParamHint", "none"));
                     return;
                 }
 
-                if (MessageBox.Show(Config.LanguageMap.GetValue<string, string>("ExecuteSerialHint2", "none"), Config.LanguageMap.GetValue<string, string>("Hint", "none"), MessageBoxButtons.OKCancel) == DialogResult.OK)
+                if (MessageBox.Show(Config.LanguageMap.GetValue("ExecuteSerialHint2", "none"), Config.LanguageMap.GetValue("Hint", "none"), MessageBoxButtons.OKCancel) == DialogResult.OK)
                 {
                     SerialTransData.SetReceiveDataHandle(NTS310SerialComm.ReceiveBackDataNTS310Handle);
                     SerialTransData.InitSerialPort(comParam);
@@ -548,7 +548,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SerialCommError", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("SerialCommError", "none"));
             }
         }
         #endregion
@@ -569,7 +569,7 @@ namespace NTSApp
                 List<string> ptList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 if (ptList == null || ptList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoDataInWinHint", "none"));
                     return null;
                 }
                 string coordOrder = null;
@@ -593,7 +593,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SaveErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("SaveErrorHint", "none"));
                 return null;
             }
             return coordVOs;
@@ -699,7 +699,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("OpenErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("OpenErrorHint", "none"));
             }
         }
         #endregion
@@ -722,7 +722,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("OpenErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("OpenErrorHint", "none"));
             }
         }
         #endregion
@@ -741,7 +741,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("OpenErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("OpenErrorHint", "none"));
             }
         }
         #endregion
@@ -760,7 +760,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("OpenErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("OpenErrorHint", "none"));
             }
         }
         #endregion
@@ -779,7 +779,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("OpenErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("OpenErrorHint", "none"));
             }
         }
         #endregion
@@ -805,7 +805,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("OpenErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("OpenErrorHint", "none"));
             }
         }
         #endregion
@@ -828,7 +828,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("OpenErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("OpenErrorHint", "none"));
             }
         }
         #endregion
@@ -848,7 +848,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("OpenErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("OpenErrorHint", "none"));
             }
         }
         #endregion
@@ -867,7 +867,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("OpenErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("OpenErrorHint", "none"));
             }
         }
         #endregion
@@ -886,7 +886,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("OpenErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("OpenErrorHint", "none"));
             }
         }
         #endregion
@@ -928,7 +928,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SaveErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("SaveErrorHint", "none"));
             }
         }
         #endregion
@@ -940,7 +940,7 @@ namespace NTSApp
                 List<string> codeList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 if (codeList == null || codeList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoDataInWinHint", "none"));
                     return;
                 }
                 List<IDataVO> list = new List<IDataVO>();
@@ -980,7 +980,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SaveErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("SaveErrorHint", "none"));
             }
         }
         #endregion
@@ -992,7 +992,7 @@ namespace NTSApp
                 List<string> strList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 if (strList == null || strList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoDataInWinHint", "none"));
                     return;
                 }
                 List<IDataVO> list = new List<IDataVO>();
@@ -1033,7 +1033,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SaveErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("SaveErrorHint", "none"));
             }
         }
         #endregion
@@ -1045,7 +1045,7 @@ namespace NTSApp
                 List<string> strList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 if (strList == null || strList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoDataInWinHint", "none"));
                     return;
                 }
                 List<IDataVO> list = new List<IDataVO>();
@@ -1065,7 +1065,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SaveErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("SaveErrorHint", "none"));
             }
         }
         #endregion
@@ -1104,12 +1104,12 @@ namespace NTSApp
                 // "JOB1.PTS" and "job1.pts" give "JOB1.RAW" and "job1.RAW".
                 string newName = Path.ChangeExtension(fileName, "RAW");
                 FileUtil.NewFileRude(newName);
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SavePTSSubItem_330RM_Hint", "none")); 
+                MessageBox.Show(Config.LanguageMap.GetValue("SavePTSSubItem_330RM_Hint", "none")); 
                 
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SaveErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("SaveErrorHint", "none"));
             }
         }
         #endregion
@@ -1149,7 +1149,7 @@ namespace NTSApp
                 List<string> strList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 if (strList == null || strList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoDataInWinHint", "none"));
                     return;
                 }
                 List<IDataVO> list = new List<IDataVO>();
@@ -1193,7 +1193,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SaveErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("SaveErrorHint", "none"));
             }
         }
         #endregion
@@ -1206,7 +1206,7 @@ namespace NTSApp
                 List<string> strList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 if (strList == null || strList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoDataInWinHint", "none"));
                     return;
                 }
                 List<IDataVO> list = new List<IDataVO>();
@@ -1228,7 +1228,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SaveErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("SaveErrorHint", "none"));
             }
         }
         #endregion
@@ -1241,7 +1241,7 @@ namespace NTSApp
                 List<string> codeList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 if (codeList == null || codeList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoDataInWinHint", "none"));
                     return;
                 }
                 List<IDataVO> list = new List<IDataVO>();
@@ -1259,7 +1259,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("SaveErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("SaveErrorHint", "none"));
             }
         }
         #endregion
@@ -1303,7 +1303,7 @@ namespace NTSApp
                 List<string> dataList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 if (dataList == null || dataList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoDataInWinHint", "none"));
                     return;
                 }
                 // Reads columns as name,N,E,Z,Code and writes name,E,N,Z,Code, so only the second
@@ -1315,7 +1315,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("ConvertErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("ConvertErrorHint", "none"));
             }
         }
         void ConverSelfSubItem_2_Click(object sender, EventArgs e)
@@ -1326,7 +1326,7 @@ namespace NTSApp
                 List<string> dataList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 if (dataList == null || dataList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoDataInWinHint", "none"));
                     return;
                 }
                 // Moves the code from the last column to the second. For example,
@@ -1337,7 +1337,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("ConvertErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("ConvertErrorHint", "none"));
             }
         }
         void ConverSelfSubItem_3_Click(object sender, EventArgs e)
@@ -1347,7 +1347,7 @@ namespace NTSApp
                 List<string> dataList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 if (dataList == null || dataList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoDataInWinHint", "none"));
                     return;
                 }
                 //设置界面
@@ -1363,7 +1363,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("ConvertErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("ConvertErrorHint", "none"));
             }
         }
         /// <summary>
@@ -1394,7 +1394,7 @@ namespace NTSApp
                 List<string> dataList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 if (dataList == null || dataList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoDataInWinHint", "none"));
                     return;
                 }
                 // The three CASS handlers call the same exporter. They differ only in the column
@@ -1406,7 +1406,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("ConvertErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("ConvertErrorHint", "none"));
             }
         }
         /// <summary>
@@ -1421,7 +1421,7 @@ namespace NTSApp
                 List<string> dataList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 if (dataList == null || dataList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoDataInWinHint", "none"));
                     return;
                 }
                 // Same export as the first CASS item, but the text is read with E before N.
@@ -1432,7 +1432,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("ConvertErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("ConvertErrorHint", "none"));
             }
         }
         /// <summary>
@@ -1447,7 +1447,7 @@ namespace NTSApp
                 List<string> dataList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 if (dataList == null || dataList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoDataInWinHint", "none"));
                     return;
                 }
                 //设置界面
@@ -1463,7 +1463,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("ConvertErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("ConvertErrorHint", "none"));
             }
         }
         /// <summary>
@@ -1478,7 +1478,7 @@ namespace NTSApp
                 List<string> dataList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 if (dataList == null || dataList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoDataInWinHint", "none"));
                     return;
                 }
                 // The three DXF handlers differ only in the declared column order, here N before
@@ -1490,7 +1490,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("ConvertErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("ConvertErrorHint", "none"));
             }
         }
         /// <summary>
@@ -1505,7 +1505,7 @@ namespace NTSApp
                 List<string> dataList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 if (dataList == null || dataList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoDataInWinHint", "none"));
                     return;
                 }
                 // Same export as the first DXF item, but the text is read with E before N.
@@ -1516,7 +1516,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("ConvertErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("ConvertErrorHint", "none"));
             }
         }
         /// <summary>
@@ -1531,7 +1531,7 @@ namespace NTSApp
                 List<string> dataList = CommonUtil.ConverText2List(RichTextStr(richTextBox.Text), "\n");
                 if (dataList == null || dataList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoDataInWinHint", "none"));
                     return;
                 }
                 //设置界面
@@ -1547,7 +1547,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("ConvertErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("ConvertErrorHint", "none"));
             }
         }
         #endregion
@@ -1565,7 +1565,7 @@ namespace NTSApp
                 List<IDataDO> rawList = GetDataDOListMem();
                 if (rawList == null || rawList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoRAWDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoRAWDataInWinHint", "none"));
                     return;
                 }
 
@@ -1611,7 +1611,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("ConvertErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("ConvertErrorHint", "none"));
             }
         }
 
@@ -1622,7 +1622,7 @@ namespace NTSApp
                 List<IDataDO> dataList = GetDataDOListMem();
                 if (dataList == null || dataList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoRAWDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoRAWDataInWinHint", "none"));
                     return;
                 }
                 // Writes one row per sight distance record: station name, backsight name,
@@ -1688,7 +1688,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("ConvertErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("ConvertErrorHint", "none"));
             }
         }
         /// <summary>
@@ -1703,7 +1703,7 @@ namespace NTSApp
                 List<IDataDO> dataList = GetDataDOListMem();
                 if (dataList == null || dataList.Count < 1)
                 {
-                    MessageBox.Show(Config.LanguageMap.GetValue<string, string>("NoRAWDataInWinHint", "none"));
+                    MessageBox.Show(Config.LanguageMap.GetValue("NoRAWDataInWinHint", "none"));
                     return;
                 }
                 // The CFG text starts with four header lines. Each station then adds a "0" line
@@ -1713,10 +1713,10 @@ namespace NTSApp
                 // data row ends with a comma before CRLF.
                 StringBuilder str = new StringBuilder();
 
-                str.Append(Config.LanguageMap.GetValue<string, string>("FormatHint", "none") + "\r\n");
-                str.Append(Config.LanguageMap.GetValue<string, string>("StationHint", "none") + "\r\n");
-                str.Append(Config.LanguageMap.GetValue<string, string>("BackSightPoint", "none") + "\r\n");
-                str.Append(Config.LanguageMap.GetValue<string, string>("SurveyPoint", "none") + "\r\n");
+                str.Append(Config.LanguageMap.GetValue("FormatHint", "none") + "\r\n");
+                str.Append(Config.LanguageMap.GetValue("StationHint", "none") + "\r\n");
+                str.Append(Config.LanguageMap.GetValue("BackSightPoint", "none") + "\r\n");
+                str.Append(Config.LanguageMap.GetValue("SurveyPoint", "none") + "\r\n");
 
                 string E = "";
                 string N = "";
@@ -1775,7 +1775,7 @@ namespace NTSApp
             }
             catch (Exception)
             {
-                MessageBox.Show(Config.LanguageMap.GetValue<string, string>("ConvertErrorHint", "none"));
+                MessageBox.Show(Config.LanguageMap.GetValue("ConvertErrorHint", "none"));
             }
         }
         /// <summary>

@@ -238,23 +238,23 @@ namespace NTS310_330.Road.LineFrm
         /// </summary>
         private void SetControlsText()
         {
-            this.Text = ExtendClass.GetValue<string, string>(Config.LanguageMap, "HAL", "");
-            this.StartRadBtn.Text =  ExtendClass.GetValue<string, string>(Config.LanguageMap, "Start", "");
-            this.StartAngleLabel.Text =  ExtendClass.GetValue<string, string>(Config.LanguageMap, "Azimuth", "");
-            this.StartELabel.Text =  ExtendClass.GetValue<string, string>(Config.LanguageMap, "E", "");
-            this.StartMileageLabel.Text =  ExtendClass.GetValue<string, string>(Config.LanguageMap, "StartMile", "");
-            this.StartNLabel.Text =  ExtendClass.GetValue<string, string>(Config.LanguageMap, "N", "");
-            this.BeelineRadBtn.Text =  ExtendClass.GetValue<string, string>(Config.LanguageMap, "Line", "");
-            this.LineLengthLabel.Text =  ExtendClass.GetValue<string, string>(Config.LanguageMap, "Length", "");
-            this.ArcRadBtn.Text =  ExtendClass.GetValue<string, string>(Config.LanguageMap, "Arc", "");
-            this.ArcLenghtLabel.Text =  ExtendClass.GetValue<string, string>(Config.LanguageMap, "ArcLength", "");
-            this.ArcRadiusLabel.Text =  ExtendClass.GetValue<string, string>(Config.LanguageMap, "ArcRad", "");
-            this.SpiralRadBtn.Text =  ExtendClass.GetValue<string, string>(Config.LanguageMap, "Spiral", "");
-            this.SpEndRadLabel.Text =  ExtendClass.GetValue<string, string>(Config.LanguageMap, "SpEndRad", "");
-            this.SpParamLabel.Text =  ExtendClass.GetValue<string, string>(Config.LanguageMap, "SpParam", "");
-            this.SpStartRadLabel.Text =  ExtendClass.GetValue<string, string>(Config.LanguageMap, "SpStartRad", "");
-            this.OK_Btn.Text =  ExtendClass.GetValue<string, string>(Config.LanguageMap, "OK_Btn", "");
-            this.Cancel_Btn.Text =  ExtendClass.GetValue<string, string>(Config.LanguageMap, "Cancel_Btn", "");
+            this.Text = Config.LanguageMap.GetValue("HAL", "");
+            this.StartRadBtn.Text =  Config.LanguageMap.GetValue("Start", "");
+            this.StartAngleLabel.Text =  Config.LanguageMap.GetValue("Azimuth", "");
+            this.StartELabel.Text =  Config.LanguageMap.GetValue("E", "");
+            this.StartMileageLabel.Text =  Config.LanguageMap.GetValue("StartMile", "");
+            this.StartNLabel.Text =  Config.LanguageMap.GetValue("N", "");
+            this.BeelineRadBtn.Text =  Config.LanguageMap.GetValue("Line", "");
+            this.LineLengthLabel.Text =  Config.LanguageMap.GetValue("Length", "");
+            this.ArcRadBtn.Text =  Config.LanguageMap.GetValue("Arc", "");
+            this.ArcLenghtLabel.Text =  Config.LanguageMap.GetValue("ArcLength", "");
+            this.ArcRadiusLabel.Text =  Config.LanguageMap.GetValue("ArcRad", "");
+            this.SpiralRadBtn.Text =  Config.LanguageMap.GetValue("Spiral", "");
+            this.SpEndRadLabel.Text =  Config.LanguageMap.GetValue("SpEndRad", "");
+            this.SpParamLabel.Text =  Config.LanguageMap.GetValue("SpParam", "");
+            this.SpStartRadLabel.Text =  Config.LanguageMap.GetValue("SpStartRad", "");
+            this.OK_Btn.Text =  Config.LanguageMap.GetValue("OK_Btn", "");
+            this.Cancel_Btn.Text =  Config.LanguageMap.GetValue("Cancel_Btn", "");
         }
 
         /// <summary>
@@ -387,12 +387,12 @@ namespace NTS310_330.Road.LineFrm
                         arcLen = LineLengthTextBox.Text;
                         if (StringUtil.IsStringEmpty(arcLen))
                         {
-                            MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "LengthEmptyHint", ""));
+                            MessageBox.Show(Config.LanguageMap.GetValue("LengthEmptyHint", ""));
                             return;
                         }
                         else if (!StringUtil.IsStrNum(arcLen))
                         {
-                            MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "LengthNumHint", ""));
+                            MessageBox.Show(Config.LanguageMap.GetValue("LengthNumHint", ""));
                             return;
                         }
                         else
@@ -416,22 +416,22 @@ namespace NTS310_330.Road.LineFrm
                         // ArcLenEmptyHint, not RadiusNumHint.
                         if (StringUtil.IsStringEmpty(arcRadius))
                         {
-                            MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "RadiusEmptyHint", ""));
+                            MessageBox.Show(Config.LanguageMap.GetValue("RadiusEmptyHint", ""));
                             return;
                         }
                         else if (StringUtil.IsStringEmpty(arcLen))
                         {
-                            MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "ArcLenEmptyHint", ""));
+                            MessageBox.Show(Config.LanguageMap.GetValue("ArcLenEmptyHint", ""));
                             return;
                         }
                         else if (!StringUtil.IsStrNum(arcRadius))
                         {
-                            MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "RadiusNumHint", ""));
+                            MessageBox.Show(Config.LanguageMap.GetValue("RadiusNumHint", ""));
                             return;
                         }
                         else if (!StringUtil.IsStrNum(arcLen))
                         {
-                            MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "ArcLenNumHint", ""));
+                            MessageBox.Show(Config.LanguageMap.GetValue("ArcLenNumHint", ""));
                             return;
                         }
                         else
@@ -451,32 +451,32 @@ namespace NTS310_330.Road.LineFrm
                         // checked for empty in that order, then for numeric in the same order.
                         if (StringUtil.IsStringEmpty(spParam))
                         {
-                            MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "ParamEmptyHint", ""));
+                            MessageBox.Show(Config.LanguageMap.GetValue("ParamEmptyHint", ""));
                             return;
                         }
                         else if (StringUtil.IsStringEmpty(spStartRad))
                         {
-                            MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "StartRadEmptyHint", ""));
+                            MessageBox.Show(Config.LanguageMap.GetValue("StartRadEmptyHint", ""));
                             return;
                         }
                         else if (StringUtil.IsStringEmpty(endRad))
                         {
-                            MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "EndRadEmptyHint", ""));
+                            MessageBox.Show(Config.LanguageMap.GetValue("EndRadEmptyHint", ""));
                             return;
                         }
                         else if (!StringUtil.IsStrNum(spParam))
                         {
-                            MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "ParamNumHint", ""));
+                            MessageBox.Show(Config.LanguageMap.GetValue("ParamNumHint", ""));
                             return;
                         }
                         else if (!StringUtil.IsStrNum(spStartRad))
                         {
-                            MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "StartRadNumHint", ""));
+                            MessageBox.Show(Config.LanguageMap.GetValue("StartRadNumHint", ""));
                             return;
                         }
                         else if (!StringUtil.IsStrNum(endRad))
                         {
-                            MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "EndRadNumHint", ""));
+                            MessageBox.Show(Config.LanguageMap.GetValue("EndRadNumHint", ""));
                             return;
                         }
                         else
@@ -498,42 +498,42 @@ namespace NTS310_330.Road.LineFrm
                         // that order and then for numeric.
                         if (StringUtil.IsStringEmpty(mile))
                         {
-                            MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "MileEmptyHint", ""));
+                            MessageBox.Show(Config.LanguageMap.GetValue("MileEmptyHint", ""));
                             return;
                         }
                         else if (StringUtil.IsStringEmpty(n))
                         {
-                            MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "NEmptyHint", ""));
+                            MessageBox.Show(Config.LanguageMap.GetValue("NEmptyHint", ""));
                             return;
                         }
                         else if (StringUtil.IsStringEmpty(e))
                         {
-                            MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "EEmptyHint", ""));
+                            MessageBox.Show(Config.LanguageMap.GetValue("EEmptyHint", ""));
                             return;
                         }
                         else if (StringUtil.IsStringEmpty(ang))
                         {
-                            MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "AngleEmptyHint", ""));
+                            MessageBox.Show(Config.LanguageMap.GetValue("AngleEmptyHint", ""));
                             return;
                         }
                         else if (!StringUtil.IsStrNum(mile))
                         {
-                            MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "MileNumHint", ""));
+                            MessageBox.Show(Config.LanguageMap.GetValue("MileNumHint", ""));
                             return;
                         }
                         else if (!StringUtil.IsStrNum(n))
                         {
-                            MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "NNumHint", ""));
+                            MessageBox.Show(Config.LanguageMap.GetValue("NNumHint", ""));
                             return;
                         }
                         else if (!StringUtil.IsStrNum(e))
                         {
-                            MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "ENumHint", ""));
+                            MessageBox.Show(Config.LanguageMap.GetValue("ENumHint", ""));
                             return;
                         }
                         else if (!StringUtil.IsStrNum(ang))
                         {
-                            MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "AngleNumHint", ""));
+                            MessageBox.Show(Config.LanguageMap.GetValue("AngleNumHint", ""));
                             return;
                         }
                         else
@@ -563,42 +563,42 @@ namespace NTS310_330.Road.LineFrm
                         string s4 = StartAngleLabelTextBox.Text;
                         if (StringUtil.IsStringEmpty(mile))
                         {
-                            System.Windows.Forms.MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "MileEmptyHint", ""));
+                            System.Windows.Forms.MessageBox.Show(Config.LanguageMap.GetValue("MileEmptyHint", ""));
                             return;
                         }
                         else if (StringUtil.IsStringEmpty(s2))
                         {
-                            System.Windows.Forms.MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "NEmptyHint", ""));
+                            System.Windows.Forms.MessageBox.Show(Config.LanguageMap.GetValue("NEmptyHint", ""));
                             return;
                         }
                         else if (StringUtil.IsStringEmpty(s3))
                         {
-                            System.Windows.Forms.MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "EEmptyHint", ""));
+                            System.Windows.Forms.MessageBox.Show(Config.LanguageMap.GetValue("EEmptyHint", ""));
                             return;
                         }
                         else if (StringUtil.IsStringEmpty(s4))
                         {
-                            System.Windows.Forms.MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "AngleEmptyHint", ""));
+                            System.Windows.Forms.MessageBox.Show(Config.LanguageMap.GetValue("AngleEmptyHint", ""));
                             return;
                         }
                         else if (!StringUtil.IsStrNum(mile))
                         {
-                            System.Windows.Forms.MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "MileNumHint", ""));
+                            System.Windows.Forms.MessageBox.Show(Config.LanguageMap.GetValue("MileNumHint", ""));
                             return;
                         }
                         else if (!StringUtil.IsStrNum(s2))
                         {
-                            System.Windows.Forms.MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "NNumHint", ""));
+                            System.Windows.Forms.MessageBox.Show(Config.LanguageMap.GetValue("NNumHint", ""));
                             return;
                         }
                         else if (!StringUtil.IsStrNum(s3))
                         {
-                            System.Windows.Forms.MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "ENumHint", ""));
+                            System.Windows.Forms.MessageBox.Show(Config.LanguageMap.GetValue("ENumHint", ""));
                             return;
                         }
                         else if (!StringUtil.IsStrNum(s4))
                         {
-                            System.Windows.Forms.MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "AngleNumHint", ""));
+                            System.Windows.Forms.MessageBox.Show(Config.LanguageMap.GetValue("AngleNumHint", ""));
                             return;
                         }
                         else
@@ -619,12 +619,12 @@ namespace NTS310_330.Road.LineFrm
                         arcLen = this.LineLengthTextBox.Text;
                         if (StringUtil.IsStringEmpty(arcLen))
                         {
-                            System.Windows.Forms.MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "LengthEmptyHint", ""));
+                            System.Windows.Forms.MessageBox.Show(Config.LanguageMap.GetValue("LengthEmptyHint", ""));
                             return;
                         }
                         else if (!StringUtil.IsStrNum(arcLen))
                         {
-                            System.Windows.Forms.MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "LengthNumHint", ""));
+                            System.Windows.Forms.MessageBox.Show(Config.LanguageMap.GetValue("LengthNumHint", ""));
                             return;
                         }
                         else
@@ -639,22 +639,22 @@ namespace NTS310_330.Road.LineFrm
                         arcLen = this.ArcLenghtTextBox.Text;
                         if (StringUtil.IsStringEmpty(arcRadius))
                         {
-                            System.Windows.Forms.MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "RadiusEmptyHint", ""));
+                            System.Windows.Forms.MessageBox.Show(Config.LanguageMap.GetValue("RadiusEmptyHint", ""));
                             return;
                         }
                         else if (StringUtil.IsStringEmpty(arcLen))
                         {
-                            System.Windows.Forms.MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "ArcLenEmptyHint", ""));
+                            System.Windows.Forms.MessageBox.Show(Config.LanguageMap.GetValue("ArcLenEmptyHint", ""));
                             return;
                         }
                         else if (!StringUtil.IsStrNum(arcRadius))
                         {
-                            System.Windows.Forms.MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "RadiusNumHint", ""));
+                            System.Windows.Forms.MessageBox.Show(Config.LanguageMap.GetValue("RadiusNumHint", ""));
                             return;
                         }
                         else if (!StringUtil.IsStrNum(arcLen))
                         {
-                            System.Windows.Forms.MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "ArcLenNumHint", ""));
+                            System.Windows.Forms.MessageBox.Show(Config.LanguageMap.GetValue("ArcLenNumHint", ""));
                             return;
                         }
                         else
@@ -671,32 +671,32 @@ namespace NTS310_330.Road.LineFrm
                         endRad = this.SpEndRadTextBox.Text;
                         if (StringUtil.IsStringEmpty(text))
                         {
-                            System.Windows.Forms.MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "ParamEmptyHint", ""));
+                            System.Windows.Forms.MessageBox.Show(Config.LanguageMap.GetValue("ParamEmptyHint", ""));
                             return;
                         }
                         else if (StringUtil.IsStringEmpty(s))
                         {
-                            System.Windows.Forms.MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "StartRadEmptyHint", ""));
+                            System.Windows.Forms.MessageBox.Show(Config.LanguageMap.GetValue("StartRadEmptyHint", ""));
                             return;
                         }
                         else if (StringUtil.IsStringEmpty(endRad))
                         {
-                            System.Windows.Forms.MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "EndRadEmptyHint", ""));
+                            System.Windows.Forms.MessageBox.Show(Config.LanguageMap.GetValue("EndRadEmptyHint", ""));
                             return;
                         }
                         else if (!StringUtil.IsStrNum(text))
                         {
-                            System.Windows.Forms.MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "ParamNumHint", ""));
+                            System.Windows.Forms.MessageBox.Show(Config.LanguageMap.GetValue("ParamNumHint", ""));
                             return;
                         }
                         else if (!StringUtil.IsStrNum(s))
                         {
-                            System.Windows.Forms.MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "StartRadNumHint", ""));
+                            System.Windows.Forms.MessageBox.Show(Config.LanguageMap.GetValue("StartRadNumHint", ""));
                             return;
                         }
                         else if (!StringUtil.IsStrNum(endRad))
                         {
-                            System.Windows.Forms.MessageBox.Show(ExtendClass.GetValue<string, string>(Config.LanguageMap, "EndRadNumHint", ""));
+                            System.Windows.Forms.MessageBox.Show(Config.LanguageMap.GetValue("EndRadNumHint", ""));
                             return;
                         }
                         else
