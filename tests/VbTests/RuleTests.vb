@@ -172,7 +172,7 @@ Public Class RuleTests
         hosen.Rows.Add("法線2", "0", "0", "", "", "2", "#FFFF80")
         f.Lbl_idx.Text = "0"
         f.Chk_Distance1.Checked = True
-        Run("Alram")
+        Run("Alarm")
         Assert.Equal("10.000", f.Txt_Distance1.Text)
         f.Lbl_idx.Text = "1"
         Dim model As New OxyPlot.PlotModel()
@@ -182,7 +182,7 @@ Public Class RuleTests
 
     <Fact>
     Public Sub WarningLightCommandsFromTheChecklist()
-        Dim items = f.Clb_PatoCommond
+        Dim items = f.Clb_PatoCommand
         Dim formHandle = f.Handle
         Dim handle = items.Handle
         Run("Check0")

@@ -14,9 +14,9 @@ Partial Class Form1
         Pnl_XY = New BufferingPanel()
         Txt_Kikakuchi = New TextBox()
         Pnl_XY_2 = New BufferingPanel()
-        Lbl_Tatget2 = New Label()
+        Lbl_Target2 = New Label()
         Txt_X2 = New TextBox()
-        Lbl_TatgetD = New Label()
+        Lbl_TargetD = New Label()
         Lbl_Direction = New Label()
         Txt_Y2 = New TextBox()
         Txt_Direction = New TextBox()
@@ -28,7 +28,7 @@ Partial Class Form1
         Chk_Distance3 = New CheckBox()
         Chk_Distance2 = New CheckBox()
         Chk_Distance1 = New CheckBox()
-        Lbl_Tatget1 = New Label()
+        Lbl_Target1 = New Label()
         Lbl_X1 = New Label()
         Txt_X1 = New TextBox()
         Lbl_KikakuchiM = New Label()
@@ -123,7 +123,7 @@ Partial Class Form1
         TabPage5 = New TabPage()
         Dgv_Point = New DoubleBufferingDataGridView()
         ToolStrip_Point = New ToolStrip()
-        Btn_DgvPoinSave = New ToolStripButton()
+        Btn_DgvPointSave = New ToolStripButton()
         ToolStripSeparator4 = New ToolStripSeparator()
         ToolStripLabel1 = New ToolStripLabel()
         Cmb_DGV_PointMark = New ToolStripComboBox()
@@ -161,11 +161,11 @@ Partial Class Form1
         Chk_UsePato = New CheckBox()
         GroupBox_Pato = New GroupBox()
         GroupBox9 = New GroupBox()
-        Btn_PatoNGCommond = New Button()
-        Btn_PatoOKCommond = New Button()
+        Btn_PatoNGCommand = New Button()
+        Btn_PatoOKCommand = New Button()
         Btn_PatoTest = New Button()
         Txt_PatoCommand = New TextBox()
-        Clb_PatoCommond = New CheckedListBox()
+        Clb_PatoCommand = New CheckedListBox()
         Btn_Unconnect3 = New Button()
         Btn_Connect3 = New Button()
         Txt_PatoNG = New TextBox()
@@ -207,7 +207,7 @@ Partial Class Form1
         Txt_AppTitle = New TextBox()
         Btn_PnlDefault = New Button()
         GroupBox12 = New GroupBox()
-        Nud_DXFtxtFontSise = New NumericUpDown()
+        Nud_DXFtxtFontSize = New NumericUpDown()
         Chk_DXF = New CheckBox()
         Label30 = New Label()
         Chk_DXFText = New CheckBox()
@@ -219,7 +219,7 @@ Partial Class Form1
         Btn_BackColorChange = New Button()
         Split_Monitoring = New SplitContainer()
         Panel4 = New Panel()
-        Pic_NowMonitaring = New PictureBox()
+        Pic_NowMonitoring = New PictureBox()
         Lbl_MouseXY = New Label()
         GroupBox15 = New GroupBox()
         Rbt_Local = New RadioButton()
@@ -302,7 +302,7 @@ Partial Class Form1
         GroupBox10.SuspendLayout()
         GroupBox8.SuspendLayout()
         GroupBox12.SuspendLayout()
-        CType(Nud_DXFtxtFontSise, ComponentModel.ISupportInitialize).BeginInit()
+        CType(Nud_DXFtxtFontSize, ComponentModel.ISupportInitialize).BeginInit()
         GroupBox11.SuspendLayout()
         CType(Pic_BackColor, ComponentModel.ISupportInitialize).BeginInit()
         CType(Split_Monitoring, ComponentModel.ISupportInitialize).BeginInit()
@@ -310,7 +310,7 @@ Partial Class Form1
         Split_Monitoring.Panel2.SuspendLayout()
         Split_Monitoring.SuspendLayout()
         Panel4.SuspendLayout()
-        CType(Pic_NowMonitaring, ComponentModel.ISupportInitialize).BeginInit()
+        CType(Pic_NowMonitoring, ComponentModel.ISupportInitialize).BeginInit()
         GroupBox15.SuspendLayout()
         GroupBox14.SuspendLayout()
         GroupBox13.SuspendLayout()
@@ -365,7 +365,7 @@ Partial Class Form1
         Pnl_XY.Controls.Add(Chk_Distance3)
         Pnl_XY.Controls.Add(Chk_Distance2)
         Pnl_XY.Controls.Add(Chk_Distance1)
-        Pnl_XY.Controls.Add(Lbl_Tatget1)
+        Pnl_XY.Controls.Add(Lbl_Target1)
         Pnl_XY.Controls.Add(Lbl_X1)
         Pnl_XY.Controls.Add(Txt_X1)
         Pnl_XY.Controls.Add(Lbl_KikakuchiM)
@@ -396,9 +396,9 @@ Partial Class Form1
         ' Pnl_XY_2
         ' 
         Pnl_XY_2.BackColor = Color.Transparent
-        Pnl_XY_2.Controls.Add(Lbl_Tatget2)
+        Pnl_XY_2.Controls.Add(Lbl_Target2)
         Pnl_XY_2.Controls.Add(Txt_X2)
-        Pnl_XY_2.Controls.Add(Lbl_TatgetD)
+        Pnl_XY_2.Controls.Add(Lbl_TargetD)
         Pnl_XY_2.Controls.Add(Lbl_Direction)
         Pnl_XY_2.Controls.Add(Txt_Y2)
         Pnl_XY_2.Controls.Add(Txt_Direction)
@@ -409,19 +409,19 @@ Partial Class Form1
         Pnl_XY_2.Size = New Size(122, 149)
         Pnl_XY_2.TabIndex = 9
         ' 
-        ' Lbl_Tatget2
+        ' Lbl_Target2
         ' 
-        Lbl_Tatget2.AutoSize = True
-        Lbl_Tatget2.BackColor = Color.Transparent
-        Lbl_Tatget2.Font = New Font("Meiryo UI", 9F)
-        Lbl_Tatget2.Image = CType(resources.GetObject("Lbl_Tatget2.Image"), Image)
-        Lbl_Tatget2.ImageAlign = ContentAlignment.MiddleLeft
-        Lbl_Tatget2.Location = New Point(5, 8)
-        Lbl_Tatget2.Name = "Lbl_Tatget2"
-        Lbl_Tatget2.Size = New Size(86, 15)
-        Lbl_Tatget2.TabIndex = 3
-        Lbl_Tatget2.Text = "　　 Target [2]"
-        Lbl_Tatget2.TextAlign = ContentAlignment.MiddleLeft
+        Lbl_Target2.AutoSize = True
+        Lbl_Target2.BackColor = Color.Transparent
+        Lbl_Target2.Font = New Font("Meiryo UI", 9F)
+        Lbl_Target2.Image = CType(resources.GetObject("Lbl_Target2.Image"), Image)
+        Lbl_Target2.ImageAlign = ContentAlignment.MiddleLeft
+        Lbl_Target2.Location = New Point(5, 8)
+        Lbl_Target2.Name = "Lbl_Target2"
+        Lbl_Target2.Size = New Size(86, 15)
+        Lbl_Target2.TabIndex = 3
+        Lbl_Target2.Text = "　　 Target [2]"
+        Lbl_Target2.TextAlign = ContentAlignment.MiddleLeft
         ' 
         ' Txt_X2
         ' 
@@ -436,19 +436,19 @@ Partial Class Form1
         Txt_X2.Text = "0.000"
         Txt_X2.TextAlign = HorizontalAlignment.Right
         ' 
-        ' Lbl_TatgetD
+        ' Lbl_TargetD
         ' 
-        Lbl_TatgetD.AutoSize = True
-        Lbl_TatgetD.BackColor = Color.Transparent
-        Lbl_TatgetD.Font = New Font("Meiryo UI", 9F)
-        Lbl_TatgetD.Image = CType(resources.GetObject("Lbl_TatgetD.Image"), Image)
-        Lbl_TatgetD.ImageAlign = ContentAlignment.MiddleLeft
-        Lbl_TatgetD.Location = New Point(5, 95)
-        Lbl_TatgetD.Name = "Lbl_TatgetD"
-        Lbl_TatgetD.Size = New Size(51, 15)
-        Lbl_TatgetD.TabIndex = 3
-        Lbl_TatgetD.Text = "　　 方位"
-        Lbl_TatgetD.TextAlign = ContentAlignment.MiddleLeft
+        Lbl_TargetD.AutoSize = True
+        Lbl_TargetD.BackColor = Color.Transparent
+        Lbl_TargetD.Font = New Font("Meiryo UI", 9F)
+        Lbl_TargetD.Image = CType(resources.GetObject("Lbl_TargetD.Image"), Image)
+        Lbl_TargetD.ImageAlign = ContentAlignment.MiddleLeft
+        Lbl_TargetD.Location = New Point(5, 95)
+        Lbl_TargetD.Name = "Lbl_TargetD"
+        Lbl_TargetD.Size = New Size(51, 15)
+        Lbl_TargetD.TabIndex = 3
+        Lbl_TargetD.Text = "　　 方位"
+        Lbl_TargetD.TextAlign = ContentAlignment.MiddleLeft
         ' 
         ' Lbl_Direction
         ' 
@@ -605,19 +605,19 @@ Partial Class Form1
         Chk_Distance1.TextImageRelation = TextImageRelation.ImageBeforeText
         Chk_Distance1.UseVisualStyleBackColor = False
         ' 
-        ' Lbl_Tatget1
+        ' Lbl_Target1
         ' 
-        Lbl_Tatget1.AutoSize = True
-        Lbl_Tatget1.BackColor = Color.Transparent
-        Lbl_Tatget1.Font = New Font("Meiryo UI", 9F)
-        Lbl_Tatget1.Image = CType(resources.GetObject("Lbl_Tatget1.Image"), Image)
-        Lbl_Tatget1.ImageAlign = ContentAlignment.MiddleLeft
-        Lbl_Tatget1.Location = New Point(5, 36)
-        Lbl_Tatget1.Name = "Lbl_Tatget1"
-        Lbl_Tatget1.Size = New Size(65, 15)
-        Lbl_Tatget1.TabIndex = 3
-        Lbl_Tatget1.Text = "　　 Target"
-        Lbl_Tatget1.TextAlign = ContentAlignment.MiddleLeft
+        Lbl_Target1.AutoSize = True
+        Lbl_Target1.BackColor = Color.Transparent
+        Lbl_Target1.Font = New Font("Meiryo UI", 9F)
+        Lbl_Target1.Image = CType(resources.GetObject("Lbl_Target1.Image"), Image)
+        Lbl_Target1.ImageAlign = ContentAlignment.MiddleLeft
+        Lbl_Target1.Location = New Point(5, 36)
+        Lbl_Target1.Name = "Lbl_Target1"
+        Lbl_Target1.Size = New Size(65, 15)
+        Lbl_Target1.TabIndex = 3
+        Lbl_Target1.Text = "　　 Target"
+        Lbl_Target1.TextAlign = ContentAlignment.MiddleLeft
         ' 
         ' Lbl_X1
         ' 
@@ -755,7 +755,7 @@ Partial Class Form1
         TrackingScale.LargeChange = 10
         TrackingScale.Location = New Point(1491, 91)
         TrackingScale.Margin = New Padding(2)
-        TrackingScale.Maximum = MaxLines
+        TrackingScale.Maximum = 100
         TrackingScale.Name = "TrackingScale"
         TrackingScale.Orientation = Orientation.Vertical
         TrackingScale.RightToLeft = RightToLeft.Yes
@@ -976,11 +976,11 @@ Partial Class Form1
     Friend WithEvents Cmb_PortName As ComboBox
     Friend WithEvents Label19 As Label
     Friend WithEvents GroupBox9 As GroupBox
-    Friend WithEvents Btn_PatoNGCommond As Button
-    Friend WithEvents Btn_PatoOKCommond As Button
+    Friend WithEvents Btn_PatoNGCommand As Button
+    Friend WithEvents Btn_PatoOKCommand As Button
     Friend WithEvents Btn_PatoTest As Button
     Friend WithEvents Txt_PatoCommand As TextBox
-    Friend WithEvents Clb_PatoCommond As CheckedListBox
+    Friend WithEvents Clb_PatoCommand As CheckedListBox
     Friend WithEvents Txt_PatoNG As TextBox
     Friend WithEvents Txt_PatoOK As TextBox
     Friend WithEvents Label26 As Label
@@ -1005,16 +1005,16 @@ Partial Class Form1
     Friend WithEvents Chk_Memori As CheckBox
     Friend WithEvents Btn_BackColorChange As Button
     Friend WithEvents GroupBox12 As GroupBox
-    Friend WithEvents Nud_DXFtxtFontSise As NumericUpDown
+    Friend WithEvents Nud_DXFtxtFontSize As NumericUpDown
     Friend WithEvents Chk_DXF As CheckBox
     Friend WithEvents Label30 As Label
     Friend WithEvents Chk_DXFText As CheckBox
-    Friend WithEvents Lbl_Tatget1 As Label
+    Friend WithEvents Lbl_Target1 As Label
     Friend WithEvents Lbl_Y1 As Label
     Friend WithEvents Txt_X1 As TextBox
     Friend WithEvents Lbl_X1 As Label
-    Friend WithEvents Lbl_TatgetD As Label
-    Friend WithEvents Lbl_Tatget2 As Label
+    Friend WithEvents Lbl_TargetD As Label
+    Friend WithEvents Lbl_Target2 As Label
     Friend WithEvents Txt_Y2 As TextBox
     Friend WithEvents Lbl_Y2 As Label
     Friend WithEvents Txt_Direction As TextBox
@@ -1067,7 +1067,7 @@ Partial Class Form1
     Friend WithEvents Label33 As Label
     Friend WithEvents Cmb_HosenNo As ComboBox
     Friend WithEvents Btn_DgvTargetSave As ToolStripButton
-    Friend WithEvents Btn_DgvPoinSave As ToolStripButton
+    Friend WithEvents Btn_DgvPointSave As ToolStripButton
     Friend WithEvents Txt_Distance3 As TextBox
     Friend WithEvents Txt_Distance4 As TextBox
     Friend WithEvents Txt_Distance2 As TextBox

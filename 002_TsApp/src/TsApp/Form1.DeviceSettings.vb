@@ -65,42 +65,42 @@ Partial Public Class Form1
         Dim Green_Flash As String
         Dim Blue_Flash As String
 
-        If Clb_PatoCommond.GetItemChecked(1) Then
+        If Clb_PatoCommand.GetItemChecked(1) Then
             Blue = 1
         Else
             Blue = 0
         End If
-        If Clb_PatoCommond.GetItemChecked(2) Then
+        If Clb_PatoCommand.GetItemChecked(2) Then
             Green = 1
         Else
             Green = 0
         End If
-        If Clb_PatoCommond.GetItemChecked(3) Then
+        If Clb_PatoCommand.GetItemChecked(3) Then
             Yellow = 1
         Else
             Yellow = 0
         End If
-        If Clb_PatoCommond.GetItemChecked(4) Then
+        If Clb_PatoCommand.GetItemChecked(4) Then
             Red = 1
         Else
             Red = 0
         End If
-        If Clb_PatoCommond.GetItemChecked(5) Then
+        If Clb_PatoCommand.GetItemChecked(5) Then
             Blue_Flash = 1
         Else
             Blue_Flash = 0
         End If
-        If Clb_PatoCommond.GetItemChecked(6) Then
+        If Clb_PatoCommand.GetItemChecked(6) Then
             Green_Flash = 1
         Else
             Green_Flash = 0
         End If
-        If Clb_PatoCommond.GetItemChecked(7) Then
+        If Clb_PatoCommand.GetItemChecked(7) Then
             Yellow_Flash = 1
         Else
             Yellow_Flash = 0
         End If
-        If Clb_PatoCommond.GetItemChecked(8) Then
+        If Clb_PatoCommand.GetItemChecked(8) Then
             Red_Flash = 1
         Else
             Red_Flash = 0
@@ -132,11 +132,11 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Btn_PatoNGCommond_Click(sender As Object, e As EventArgs) Handles Btn_PatoNGCommond.Click
+    Private Sub Btn_PatoNGCommand_Click(sender As Object, e As EventArgs) Handles Btn_PatoNGCommand.Click
         Txt_PatoNG.Text = Txt_PatoCommand.Text
     End Sub
 
-    Private Sub Btn_PatoOKCommond_Click(sender As Object, e As EventArgs) Handles Btn_PatoOKCommond.Click
+    Private Sub Btn_PatoOKCommand_Click(sender As Object, e As EventArgs) Handles Btn_PatoOKCommand.Click
         Txt_PatoOK.Text = Txt_PatoCommand.Text
     End Sub
 #End Region

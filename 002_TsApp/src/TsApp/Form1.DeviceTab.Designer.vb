@@ -247,11 +247,11 @@ Partial Class Form1
         '
         'GroupBox9
         '
-        GroupBox9.Controls.Add(Btn_PatoNGCommond)
-        GroupBox9.Controls.Add(Btn_PatoOKCommond)
+        GroupBox9.Controls.Add(Btn_PatoNGCommand)
+        GroupBox9.Controls.Add(Btn_PatoOKCommand)
         GroupBox9.Controls.Add(Btn_PatoTest)
         GroupBox9.Controls.Add(Txt_PatoCommand)
-        GroupBox9.Controls.Add(Clb_PatoCommond)
+        GroupBox9.Controls.Add(Clb_PatoCommand)
         GroupBox9.Location = New Point(15, 162)
         GroupBox9.Name = "GroupBox9"
         GroupBox9.Size = New Size(289, 195)
@@ -259,31 +259,31 @@ Partial Class Form1
         GroupBox9.TabStop = False
         GroupBox9.Text = "PATLITEコマンド作成"
         '
-        'Btn_PatoNGCommond
+        'Btn_PatoNGCommand
         '
-        Btn_PatoNGCommond.Image = CType(resources.GetObject("Btn_PatoNGCommond.Image"), Image)
-        Btn_PatoNGCommond.Location = New Point(181, 153)
-        Btn_PatoNGCommond.Name = "Btn_PatoNGCommond"
-        Btn_PatoNGCommond.Size = New Size(93, 30)
-        Btn_PatoNGCommond.TabIndex = 4
-        Btn_PatoNGCommond.TabStop = False
-        Btn_PatoNGCommond.Text = "NGに適用"
-        Btn_PatoNGCommond.TextAlign = ContentAlignment.MiddleRight
-        Btn_PatoNGCommond.TextImageRelation = TextImageRelation.ImageBeforeText
-        Btn_PatoNGCommond.UseVisualStyleBackColor = True
+        Btn_PatoNGCommand.Image = CType(resources.GetObject("Btn_PatoNGCommand.Image"), Image)
+        Btn_PatoNGCommand.Location = New Point(181, 153)
+        Btn_PatoNGCommand.Name = "Btn_PatoNGCommand"
+        Btn_PatoNGCommand.Size = New Size(93, 30)
+        Btn_PatoNGCommand.TabIndex = 4
+        Btn_PatoNGCommand.TabStop = False
+        Btn_PatoNGCommand.Text = "NGに適用"
+        Btn_PatoNGCommand.TextAlign = ContentAlignment.MiddleRight
+        Btn_PatoNGCommand.TextImageRelation = TextImageRelation.ImageBeforeText
+        Btn_PatoNGCommand.UseVisualStyleBackColor = True
         '
-        'Btn_PatoOKCommond
+        'Btn_PatoOKCommand
         '
-        Btn_PatoOKCommond.Image = CType(resources.GetObject("Btn_PatoOKCommond.Image"), Image)
-        Btn_PatoOKCommond.Location = New Point(181, 117)
-        Btn_PatoOKCommond.Name = "Btn_PatoOKCommond"
-        Btn_PatoOKCommond.Size = New Size(93, 30)
-        Btn_PatoOKCommond.TabIndex = 4
-        Btn_PatoOKCommond.TabStop = False
-        Btn_PatoOKCommond.Text = "OKに適用"
-        Btn_PatoOKCommond.TextAlign = ContentAlignment.MiddleRight
-        Btn_PatoOKCommond.TextImageRelation = TextImageRelation.ImageBeforeText
-        Btn_PatoOKCommond.UseVisualStyleBackColor = True
+        Btn_PatoOKCommand.Image = CType(resources.GetObject("Btn_PatoOKCommand.Image"), Image)
+        Btn_PatoOKCommand.Location = New Point(181, 117)
+        Btn_PatoOKCommand.Name = "Btn_PatoOKCommand"
+        Btn_PatoOKCommand.Size = New Size(93, 30)
+        Btn_PatoOKCommand.TabIndex = 4
+        Btn_PatoOKCommand.TabStop = False
+        Btn_PatoOKCommand.Text = "OKに適用"
+        Btn_PatoOKCommand.TextAlign = ContentAlignment.MiddleRight
+        Btn_PatoOKCommand.TextImageRelation = TextImageRelation.ImageBeforeText
+        Btn_PatoOKCommand.UseVisualStyleBackColor = True
         '
         'Btn_PatoTest
         '
@@ -306,16 +306,16 @@ Partial Class Form1
         Txt_PatoCommand.TabIndex = 1
         Txt_PatoCommand.TabStop = False
         '
-        'Clb_PatoCommond
+        'Clb_PatoCommand
         '
-        Clb_PatoCommond.BorderStyle = BorderStyle.None
-        Clb_PatoCommond.CheckOnClick = True
-        Clb_PatoCommond.FormattingEnabled = True
-        Clb_PatoCommond.Items.AddRange(New Object() {"OFF", "赤：点灯", "黃：点灯", "緑：点灯", "アラーム：ピピピピ", "アラーム：ピーピー", "赤：点滅", "黄：点滅", "緑：点滅"})
-        Clb_PatoCommond.Location = New Point(15, 22)
-        Clb_PatoCommond.Name = "Clb_PatoCommond"
-        Clb_PatoCommond.Size = New Size(125, 162)
-        Clb_PatoCommond.TabIndex = 0
+        Clb_PatoCommand.BorderStyle = BorderStyle.None
+        Clb_PatoCommand.CheckOnClick = True
+        Clb_PatoCommand.FormattingEnabled = True
+        Clb_PatoCommand.Items.AddRange(New Object() {"OFF", "赤：点灯", "黃：点灯", "緑：点灯", "アラーム：ピピピピ", "アラーム：ピーピー", "赤：点滅", "黄：点滅", "緑：点滅"})
+        Clb_PatoCommand.Location = New Point(15, 22)
+        Clb_PatoCommand.Name = "Clb_PatoCommand"
+        Clb_PatoCommand.Size = New Size(125, 162)
+        Clb_PatoCommand.TabIndex = 0
         '
         'Btn_Unconnect3
         '
@@ -751,7 +751,7 @@ Partial Class Form1
         '
         'GroupBox12
         '
-        GroupBox12.Controls.Add(Nud_DXFtxtFontSise)
+        GroupBox12.Controls.Add(Nud_DXFtxtFontSize)
         GroupBox12.Controls.Add(Chk_DXF)
         GroupBox12.Controls.Add(Label30)
         GroupBox12.Controls.Add(Chk_DXFText)
@@ -762,16 +762,16 @@ Partial Class Form1
         GroupBox12.TabStop = False
         GroupBox12.Text = "DXF"
         '
-        'Nud_DXFtxtFontSise
+        'Nud_DXFtxtFontSize
         '
-        Nud_DXFtxtFontSise.Location = New Point(96, 78)
-        Nud_DXFtxtFontSise.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
-        Nud_DXFtxtFontSise.Name = "Nud_DXFtxtFontSise"
-        Nud_DXFtxtFontSise.Size = New Size(49, 23)
-        Nud_DXFtxtFontSise.TabIndex = 5
-        Nud_DXFtxtFontSise.TabStop = False
-        Nud_DXFtxtFontSise.TextAlign = HorizontalAlignment.Center
-        Nud_DXFtxtFontSise.Value = New Decimal(New Integer() {12, 0, 0, 0})
+        Nud_DXFtxtFontSize.Location = New Point(96, 78)
+        Nud_DXFtxtFontSize.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Nud_DXFtxtFontSize.Name = "Nud_DXFtxtFontSize"
+        Nud_DXFtxtFontSize.Size = New Size(49, 23)
+        Nud_DXFtxtFontSize.TabIndex = 5
+        Nud_DXFtxtFontSize.TabStop = False
+        Nud_DXFtxtFontSize.TextAlign = HorizontalAlignment.Center
+        Nud_DXFtxtFontSize.Value = New Decimal(New Integer() {12, 0, 0, 0})
         '
         'Chk_DXF
         '

@@ -473,7 +473,7 @@ Partial Public Class Form1
         ' Reached only when the port is open. A failed Open returns False before these controls
         ' change.
         Btn_Mstart.Enabled = False
-        Pic_NowMonitaring.Visible = True
+        Pic_NowMonitoring.Visible = True
 
         Return True
 
@@ -557,7 +557,7 @@ Partial Public Class Form1
         '測量操作有効化
         Btn_Mstart.Enabled = True
 
-        Pic_NowMonitaring.Visible = False
+        Pic_NowMonitoring.Visible = False
 
     End Sub
 
@@ -603,7 +603,7 @@ Partial Public Class Form1
     End Sub
 
     'パトランプコマンド選択
-    Private Sub Clb_PatoCommond_ItemCheck(sender As Object, e As ItemCheckEventArgs) Handles Clb_PatoCommond.ItemCheck
+    Private Sub Clb_PatoCommand_ItemCheck(sender As Object, e As ItemCheckEventArgs) Handles Clb_PatoCommand.ItemCheck
 
         ' Item 0 clears items 1 to 8, so the list must hold at least nine items. Checking any of
         ' 1–8 clears item 0, and the pairs 1/6, 2/7, 3/8 and 4/5 exclude each other. The new state
@@ -613,40 +613,40 @@ Partial Public Class Form1
             '３色ランプ　点灯消灯のみ選択可
             Case 0
                 For i As Integer = 1 To 8
-                    Clb_PatoCommond.SetItemChecked(i, False)
+                    Clb_PatoCommand.SetItemChecked(i, False)
                 Next
 
             Case 1
-                Clb_PatoCommond.SetItemChecked(0, False)
-                Clb_PatoCommond.SetItemChecked(6, False)
+                Clb_PatoCommand.SetItemChecked(0, False)
+                Clb_PatoCommand.SetItemChecked(6, False)
 
             Case 2
-                Clb_PatoCommond.SetItemChecked(0, False)
-                Clb_PatoCommond.SetItemChecked(7, False)
+                Clb_PatoCommand.SetItemChecked(0, False)
+                Clb_PatoCommand.SetItemChecked(7, False)
 
             Case 3
-                Clb_PatoCommond.SetItemChecked(0, False)
-                Clb_PatoCommond.SetItemChecked(8, False)
+                Clb_PatoCommand.SetItemChecked(0, False)
+                Clb_PatoCommand.SetItemChecked(8, False)
 
             Case 4
-                Clb_PatoCommond.SetItemChecked(0, False)
-                Clb_PatoCommond.SetItemChecked(5, False)
+                Clb_PatoCommand.SetItemChecked(0, False)
+                Clb_PatoCommand.SetItemChecked(5, False)
 
             Case 5
-                Clb_PatoCommond.SetItemChecked(0, False)
-                Clb_PatoCommond.SetItemChecked(4, False)
+                Clb_PatoCommand.SetItemChecked(0, False)
+                Clb_PatoCommand.SetItemChecked(4, False)
 
             Case 6
-                Clb_PatoCommond.SetItemChecked(0, False)
-                Clb_PatoCommond.SetItemChecked(1, False)
+                Clb_PatoCommand.SetItemChecked(0, False)
+                Clb_PatoCommand.SetItemChecked(1, False)
 
             Case 7
-                Clb_PatoCommond.SetItemChecked(0, False)
-                Clb_PatoCommond.SetItemChecked(2, False)
+                Clb_PatoCommand.SetItemChecked(0, False)
+                Clb_PatoCommand.SetItemChecked(2, False)
 
             Case 8
-                Clb_PatoCommond.SetItemChecked(0, False)
-                Clb_PatoCommond.SetItemChecked(3, False)
+                Clb_PatoCommand.SetItemChecked(0, False)
+                Clb_PatoCommand.SetItemChecked(3, False)
 
         End Select
 

@@ -319,7 +319,7 @@ Partial Public Class Form1
     End Sub
 
     '法線ComboBoxにStationNoをセット
-    Private Sub Cmb_Hosen_DropDown(sender As Object, e As EventArgs) Handles Cmb_HosenNo.DropDown
+    Private Sub Cmb_HosenNo_DropDown(sender As Object, e As EventArgs) Handles Cmb_HosenNo.DropDown
         Cmb_HosenNo.Items.Clear()
         For Each row As DataGridViewRow In Dgv_Hosen.Rows
             ' Items are the row index plus 1, so SelectedIndex is the row index itself. That is
@@ -329,7 +329,7 @@ Partial Public Class Form1
     End Sub
 
     '法線nameComboBox設定でAnnotationメソッド発動とIndex応答
-    Private Sub Cmb_HosenNo_DropDownClosed(sender As Object, e As EventArgs) Handles Cmb_HosenNo.SelectedIndexChanged
+    Private Sub Cmb_HosenNo_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Cmb_HosenNo.SelectedIndexChanged
         '半径/円弧長線注釈でCircleIdx検索するためlbl.Text
         Lbl_idx.Text = Cmb_HosenNo.SelectedIndex
         Annotation(Pv_SettingView.Model)
@@ -473,7 +473,7 @@ Partial Public Class Form1
     End Sub
 
     '測点設定保存
-    Private Sub Btn_DgvPoinSave_Click(sender As Object, e As EventArgs) Handles Btn_DgvPoinSave.Click
+    Private Sub Btn_DgvPointSave_Click(sender As Object, e As EventArgs) Handles Btn_DgvPointSave.Click
         Annotation(Pv_SettingView.Model)
         Annotation(Pv_Main.Model)
         CsvFileSave(Dgv_Point, Application.StartupPath & "\Data\Point.csv")

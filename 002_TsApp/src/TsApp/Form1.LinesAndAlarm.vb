@@ -91,7 +91,7 @@ Partial Public Class Form1
                     Dim txtAnnotation As New TextAnnotation With {
                         .Font = "HG創英角ｺﾞｼｯｸUB", 'フォント
                         .Text = values(0).Substring(0), '文字
-                        .FontSize = CDbl(Nud_DXFtxtFontSise.Value),
+                        .FontSize = CDbl(Nud_DXFtxtFontSize.Value),
                         .TextHorizontalAlignment = OxyPlot.HorizontalAlignment.Center,
                         .TextVerticalAlignment = OxyPlot.VerticalAlignment.Middle,
                         .StrokeThickness = 0
@@ -223,7 +223,7 @@ Partial Public Class Form1
     ''' reference line, then beeps. Returns without beeping unless cells 1 to 5 of the row all parse
     ''' as numbers.
     ''' </summary>
-    Private Sub Alram()
+    Private Sub Alarm()
         Dim pointDict As New Dictionary(Of String, PointF)
         ' Points go in sorted by name. The first point of a duplicated name is kept and the
         ' rest are dropped.

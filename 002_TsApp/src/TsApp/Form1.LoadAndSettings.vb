@@ -21,7 +21,7 @@ Partial Public Class Form1
         ' Load runs on the UI thread, so DoEvents is needed for the splash to repaint its
         ' progress.
         Application.DoEvents()
-        System.Threading.Thread.Sleep(MaxLines)
+        System.Threading.Thread.Sleep(100)
 
         'ファイル関連
         If Not System.IO.File.Exists(fileName) Then
@@ -38,14 +38,14 @@ Partial Public Class Form1
         frm.ProgressVal = 8
         frm.ProgressMsg = "Loading settings……"
         Application.DoEvents()
-        System.Threading.Thread.Sleep(MaxLines)
+        System.Threading.Thread.Sleep(100)
         '以降、アプリ設定に基づく初期表示の諸々
         AppSettings_Load()
 
         frm.ProgressVal = 9
         frm.ProgressMsg = "Loading site configuration……"
         Application.DoEvents()
-        System.Threading.Thread.Sleep(MaxLines)
+        System.Threading.Thread.Sleep(100)
         'MainスレッドでしかDGVへのアクセスを許可しないため、ここで表示処理。
         '他スレッドからのコール時も、ここの関数内でMainスレッドへ処理を向ける。
         DGV_Target_Show()
@@ -55,7 +55,7 @@ Partial Public Class Form1
         frm.ProgressVal = 10
         frm.ProgressMsg = "Loading data to display screen……"
         Application.DoEvents()
-        System.Threading.Thread.Sleep(MaxLines)
+        System.Threading.Thread.Sleep(100)
         MonitorPlot(Pv_Main)
         MonitorPlot(Pv_SettingView)
         TargetPlot()
@@ -116,7 +116,6 @@ Partial Public Class Form1
 
         Lbl_TrackingScale.Visible = appSettings.OnTarget
         Lbl_TrackingScale.Text = appSettings.TargetScale & "m"
-        Lbl_TrackingScale.Visible = appSettings.OnTarget
         Lbl_TrackingScale.BackColor = System.Drawing.ColorTranslator.FromHtml(appSettings.BackColor)
         ' The text colour is derived from the label's background components, keeping it readable
         ' on the chosen back colour.
@@ -131,7 +130,7 @@ Partial Public Class Form1
         Chk_HojoMemori.Checked = appSettings.Chk_HojoMemori
         Chk_DXF.Checked = appSettings.Chk_DXF
         Chk_DXFText.Checked = appSettings.Chk_DXFMoji
-        Nud_DXFtxtFontSise.Value = appSettings.DXFMojiSize
+        Nud_DXFtxtFontSize.Value = appSettings.DXFMojiSize
         Nud_HikiTxtSize.Value = appSettings.HikiTxtSize
         Cmb_HikiAngle.Text = appSettings.HikiAngle
         Split_Monitoring.Panel2Collapsed = True
@@ -224,7 +223,7 @@ Partial Public Class Form1
         appSettings.Chk_HojoMemori = Chk_HojoMemori.CheckState
         appSettings.Chk_DXF = Chk_DXF.CheckState
         appSettings.Chk_DXFMoji = Chk_DXFText.CheckState
-        appSettings.DXFMojiSize = Nud_DXFtxtFontSise.Value
+        appSettings.DXFMojiSize = Nud_DXFtxtFontSize.Value
         appSettings.HikiTxtSize = Nud_HikiTxtSize.Value
         ' This cast needs numeric text. A non-numeric value makes CType throw before SaveXml runs,
         ' so nothing is saved.

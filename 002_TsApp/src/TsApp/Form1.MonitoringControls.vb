@@ -151,7 +151,7 @@ Partial Public Class Form1
         isAlarmActive = False
         PortPATO.Close()
         Btn_Mstart.Enabled = True
-        Pic_NowMonitaring.Visible = False
+        Pic_NowMonitoring.Visible = False
     End Sub
 
     ''' <summary>
@@ -200,15 +200,15 @@ Partial Public Class Form1
         ' not sent there.
         If Type.GetType("Mono.Runtime") Is Nothing Then
             Me.Activate()
-            Thread.Sleep(MaxLines)
+            Thread.Sleep(100)
             ' Alt+PrintScreen copies the active window to the clipboard, which is why the form is
             ' activated before each send.
             SendKeys.SendWait("%{PRTSC}")
             Me.Activate()
-            Thread.Sleep(MaxLines)
+            Thread.Sleep(100)
             SendKeys.SendWait("%{PRTSC}")
             Me.Activate()
-            Thread.Sleep(MaxLines)
+            Thread.Sleep(100)
             SendKeys.SendWait("%{PRTSC}")
             iData = Clipboard.GetDataObject()
         End If
@@ -274,7 +274,7 @@ Partial Public Class Form1
         Annotation(Pv_SettingView.Model)
     End Sub
 
-    Private Sub Nud_DXFtxtFontSise_ValueChanged(sender As Object, e As EventArgs) Handles Nud_DXFtxtFontSise.ValueChanged, Nud_HosenFontSize.ValueChanged
+    Private Sub Nud_DXFtxtFontSize_ValueChanged(sender As Object, e As EventArgs) Handles Nud_DXFtxtFontSize.ValueChanged, Nud_HosenFontSize.ValueChanged
         If OpenLoad_flag <> 1 Then Exit Sub
         Annotation(Pv_Main.Model)
         Annotation(Pv_SettingView.Model)
@@ -355,10 +355,9 @@ Partial Public Class Form1
         isDragging = False
     End Sub
 
-    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Btn_PnlDefault.Click
+    Private Sub Btn_PnlDefault_Click(sender As Object, e As EventArgs) Handles Btn_PnlDefault.Click
         ' パネルを既定の位置に戻す
-        Dim defaultLocation As New Point(80, 40)
-        Pnl_XY.Location = defaultLocation
+        Pnl_XY.Location = New Point(80, 40)
     End Sub
 
     Private Sub Btn_ShowTarget2_Click(sender As Object, e As EventArgs) Handles Btn_ShowTarget2.Click
@@ -381,7 +380,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Form1_KeyDown(sender As Object, e As KeyEventArgs) Handles Pv_Main.KeyDown
+    Private Sub PlotView_KeyDown(sender As Object, e As KeyEventArgs) Handles Pv_Main.KeyDown
         Dim dlt As Double
 
         ' The step is 0.1, 0.01 or 0.001 depending on the selected button. Results are formatted

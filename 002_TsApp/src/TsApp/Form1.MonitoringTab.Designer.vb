@@ -24,7 +24,7 @@ Partial Class Form1
         '
         'Panel4
         '
-        Me.Panel4.Controls.Add(Me.Pic_NowMonitaring)
+        Me.Panel4.Controls.Add(Me.Pic_NowMonitoring)
         Me.Panel4.Controls.Add(Me.Lbl_MouseXY)
         Me.Panel4.Controls.Add(Me.GroupBox15)
         Me.Panel4.Controls.Add(Me.Btn_Screenshot)
@@ -38,17 +38,17 @@ Partial Class Form1
         Me.Panel4.Size = New System.Drawing.Size(1543, 54)
         Me.Panel4.TabIndex = 3
         '
-        'Pic_NowMonitaring
+        'Pic_NowMonitoring
         '
-        Me.Pic_NowMonitaring.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Pic_NowMonitaring.Image = CType(resources.GetObject("Pic_NowMonitaring.Image"), System.Drawing.Image)
-        Me.Pic_NowMonitaring.Location = New System.Drawing.Point(1411, 6)
-        Me.Pic_NowMonitaring.Name = "Pic_NowMonitaring"
-        Me.Pic_NowMonitaring.Size = New System.Drawing.Size(121, 17)
-        Me.Pic_NowMonitaring.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
-        Me.Pic_NowMonitaring.TabIndex = 3
-        Me.Pic_NowMonitaring.TabStop = False
-        Me.Pic_NowMonitaring.Visible = False
+        Me.Pic_NowMonitoring.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.Pic_NowMonitoring.Image = CType(resources.GetObject("Pic_NowMonitoring.Image"), System.Drawing.Image)
+        Me.Pic_NowMonitoring.Location = New System.Drawing.Point(1411, 6)
+        Me.Pic_NowMonitoring.Name = "Pic_NowMonitoring"
+        Me.Pic_NowMonitoring.Size = New System.Drawing.Size(121, 17)
+        Me.Pic_NowMonitoring.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.Pic_NowMonitoring.TabIndex = 3
+        Me.Pic_NowMonitoring.TabStop = False
+        Me.Pic_NowMonitoring.Visible = False
         '
         'Lbl_MouseXY
         '
@@ -468,7 +468,7 @@ Partial Class Form1
         Me.GroupBox8.PerformLayout()
         Me.GroupBox12.ResumeLayout(False)
         Me.GroupBox12.PerformLayout()
-        CType(Me.Nud_DXFtxtFontSise, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Nud_DXFtxtFontSize, System.ComponentModel.ISupportInitialize).EndInit()
         Me.GroupBox11.ResumeLayout(False)
         Me.GroupBox11.PerformLayout()
         CType(Me.Pic_BackColor, System.ComponentModel.ISupportInitialize).EndInit()
@@ -478,7 +478,7 @@ Partial Class Form1
         Me.Split_Monitoring.ResumeLayout(False)
         Me.Panel4.ResumeLayout(False)
         Me.Panel4.PerformLayout()
-        CType(Me.Pic_NowMonitaring, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Pic_NowMonitoring, System.ComponentModel.ISupportInitialize).EndInit()
         Me.GroupBox15.ResumeLayout(False)
         Me.GroupBox14.ResumeLayout(False)
         Me.GroupBox14.PerformLayout()

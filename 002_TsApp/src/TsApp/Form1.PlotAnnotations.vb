@@ -115,7 +115,7 @@ Partial Public Class Form1
 
         ' The alarm runs only after the outline and labels have been rebuilt.
         If Chk_Kanshi.Checked Then
-            Alram() '監視
+            Alarm() '監視
         End If
 
     End Sub

@@ -573,7 +573,7 @@ Partial Class Form1
         'Txt_LocalAngle
         Txt_LocalAngle.Location = New Point(85, 106)
         Txt_LocalAngle.Name = "Txt_LocalAngle"
-        Txt_LocalAngle.Size = New Size(MaxLines, 23)
+        Txt_LocalAngle.Size = New Size(100, 23)
         Txt_LocalAngle.TabIndex = 1
         Txt_LocalAngle.TabStop = False
         Txt_LocalAngle.Text = "0"
@@ -581,7 +581,7 @@ Partial Class Form1
         'Txt_LocalY
         Txt_LocalY.Location = New Point(85, 67)
         Txt_LocalY.Name = "Txt_LocalY"
-        Txt_LocalY.Size = New Size(MaxLines, 23)
+        Txt_LocalY.Size = New Size(100, 23)
         Txt_LocalY.TabIndex = 1
         Txt_LocalY.TabStop = False
         Txt_LocalY.Text = "0"
@@ -589,7 +589,7 @@ Partial Class Form1
         'Txt_LocalX
         Txt_LocalX.Location = New Point(85, 28)
         Txt_LocalX.Name = "Txt_LocalX"
-        Txt_LocalX.Size = New Size(MaxLines, 23)
+        Txt_LocalX.Size = New Size(100, 23)
         Txt_LocalX.TabIndex = 1
         Txt_LocalX.TabStop = False
         Txt_LocalX.Text = "0"
@@ -662,19 +662,19 @@ Partial Class Form1
         Dgv_Point.TabStop = False
         'ToolStrip_Point
         ToolStrip_Point.Font = New Font("Meiryo UI", 9.0F, FontStyle.Regular, GraphicsUnit.Point, CByte(128))
-        ToolStrip_Point.Items.AddRange(New ToolStripItem() {Btn_DgvPoinSave, ToolStripSeparator4, ToolStripLabel1, Cmb_DGV_PointMark, Btn_DGV_PointColor, Btn_DGV_PointRefresh, Btn_DGV_PointEdit})
+        ToolStrip_Point.Items.AddRange(New ToolStripItem() {Btn_DgvPointSave, ToolStripSeparator4, ToolStripLabel1, Cmb_DGV_PointMark, Btn_DGV_PointColor, Btn_DGV_PointRefresh, Btn_DGV_PointEdit})
         ToolStrip_Point.Location = New Point(0, 0)
         ToolStrip_Point.Name = "ToolStrip_Point"
         ToolStrip_Point.Size = New Size(552, 31)
         ToolStrip_Point.TabIndex = 0
         ToolStrip_Point.Text = "ToolStrip2"
-        'Btn_DgvPoinSave
-        Btn_DgvPoinSave.Image = CType(resources.GetObject("Btn_DgvPoinSave.Image"), Image)
-        Btn_DgvPoinSave.ImageScaling = ToolStripItemImageScaling.None
-        Btn_DgvPoinSave.ImageTransparentColor = Color.Magenta
-        Btn_DgvPoinSave.Name = "Btn_DgvPoinSave"
-        Btn_DgvPoinSave.Size = New Size(59, 28)
-        Btn_DgvPoinSave.Text = "保存"
+        'Btn_DgvPointSave
+        Btn_DgvPointSave.Image = CType(resources.GetObject("Btn_DgvPointSave.Image"), Image)
+        Btn_DgvPointSave.ImageScaling = ToolStripItemImageScaling.None
+        Btn_DgvPointSave.ImageTransparentColor = Color.Magenta
+        Btn_DgvPointSave.Name = "Btn_DgvPointSave"
+        Btn_DgvPointSave.Size = New Size(59, 28)
+        Btn_DgvPointSave.Text = "保存"
         'ToolStripSeparator4
         ToolStripSeparator4.Name = "ToolStripSeparator4"
         ToolStripSeparator4.Size = New Size(6, 31)

@@ -1,14 +1,3 @@
-Imports System.ComponentModel
-Imports System.Drawing.Drawing2D
-Imports System.Security.Cryptography
-Imports System.Windows.Forms
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement
-Imports System.Xml.Serialization
-Imports netDxf
-Imports netDxf.Entities
-Imports netDxf.Tables
-
-
 Namespace TsApp
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form

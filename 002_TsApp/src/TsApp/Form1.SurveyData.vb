@@ -12,10 +12,6 @@ Namespace TsApp
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    ' To buffer data from the serial port
-
-    ' Constant for max number of lines
-
     Public Sub UpdateTxt_LogTS1()
 
         If PortTS1.BytesToRead = 0 Then
@@ -373,15 +369,15 @@ Partial Public Class Form1
         Lbl_pnlXYTitle.BackColor = Color.FromArgb(120, backgroundColor.R, backgroundColor.G, backgroundColor.B)
         Lbl_pnlXYTitle.ForeColor = textColor
 
-        Lbl_Tatget1.ForeColor = textColor
+        Lbl_Target1.ForeColor = textColor
         Lbl_X1.ForeColor = textColor
         Lbl_Y1.ForeColor = textColor
 
-        Lbl_Tatget2.ForeColor = textColor
+        Lbl_Target2.ForeColor = textColor
         Lbl_X2.ForeColor = textColor
         Lbl_Y2.ForeColor = textColor
 
-        Lbl_TatgetD.ForeColor = textColor
+        Lbl_TargetD.ForeColor = textColor
         Lbl_Direction.ForeColor = textColor
 
         Pic_HoiMark.BackColor = backgroundColor

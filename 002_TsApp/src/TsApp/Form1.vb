@@ -23,7 +23,7 @@ Partial Public Class Form1
     Friend WithEvents Btn_Screenshot As Button
     Friend WithEvents Btn_DispSettings As Button
     Friend WithEvents Lbl_MouseXY As Label
-    Friend WithEvents Pic_NowMonitaring As PictureBox
+    Friend WithEvents Pic_NowMonitoring As PictureBox
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents Lbl_TrackingScale As Label
     Friend WithEvents Pnl_XY_2 As BufferingPanel
