@@ -185,18 +185,18 @@ Public Class RuleTests
         Dim items = f.Clb_PatoCommand
         Dim formHandle = f.Handle
         Dim handle = items.Handle
-        Run("Check0")
+        Run("MakePatoCommand")
         Assert.Equal("@??0??!", f.Txt_PatoCommand.Text)
         items.SetItemChecked(4, True)
         items.SetItemChecked(6, True)
         Application.DoEvents()
-        Run("Check0")
+        Run("MakePatoCommand")
         Assert.Equal("@??128!", f.Txt_PatoCommand.Text)
         items.SetItemChecked(4, False)
         items.SetItemChecked(6, False)
         items.SetItemChecked(8, True)
         Application.DoEvents()
-        Run("Check0")
+        Run("MakePatoCommand")
         Assert.Equal("@??180!", f.Txt_PatoCommand.Text)
         ' The light is connected only with a baud rate, and after a stop the next alarm lights it
         ' again. The sound button with no file says so.

@@ -52,48 +52,48 @@ Partial Public Class Form1
 
 #Region "パトライト"
     ''' <summary>
-    ''' Builds the tower command from the checklist. Item 0 is never read; items 1-4 light blue,
-    ''' green, yellow and red, and items 5-8 flash them.
+    ''' Builds the tower command from the checklist as its items name them. Item 0 is never read;
+    ''' items 1-3 light red, yellow and green, 4 and 5 sound the two alarms, and 6-8 flash the lamps.
     ''' </summary>
-    Private Sub Check0()
-        Dim Red As String
-        Dim Yellow As String
+    Private Sub MakePatoCommand()
+        Dim Alarm1 As String
         Dim Green As String
-        Dim Blue As String
-        Dim Red_Flash As String
-        Dim Yellow_Flash As String
+        Dim Yellow As String
+        Dim Red As String
         Dim Green_Flash As String
-        Dim Blue_Flash As String
+        Dim Yellow_Flash As String
+        Dim Red_Flash As String
+        Dim Alarm2 As String
 
         If Clb_PatoCommand.GetItemChecked(1) Then
-            Blue = 1
-        Else
-            Blue = 0
-        End If
-        If Clb_PatoCommand.GetItemChecked(2) Then
-            Green = 1
-        Else
-            Green = 0
-        End If
-        If Clb_PatoCommand.GetItemChecked(3) Then
-            Yellow = 1
-        Else
-            Yellow = 0
-        End If
-        If Clb_PatoCommand.GetItemChecked(4) Then
             Red = 1
         Else
             Red = 0
         End If
-        If Clb_PatoCommand.GetItemChecked(5) Then
-            Blue_Flash = 1
+        If Clb_PatoCommand.GetItemChecked(2) Then
+            Yellow = 1
         Else
-            Blue_Flash = 0
+            Yellow = 0
+        End If
+        If Clb_PatoCommand.GetItemChecked(3) Then
+            Green = 1
+        Else
+            Green = 0
+        End If
+        If Clb_PatoCommand.GetItemChecked(4) Then
+            Alarm1 = 1
+        Else
+            Alarm1 = 0
+        End If
+        If Clb_PatoCommand.GetItemChecked(5) Then
+            Alarm2 = 1
+        Else
+            Alarm2 = 0
         End If
         If Clb_PatoCommand.GetItemChecked(6) Then
-            Green_Flash = 1
+            Red_Flash = 1
         Else
-            Green_Flash = 0
+            Red_Flash = 0
         End If
         If Clb_PatoCommand.GetItemChecked(7) Then
             Yellow_Flash = 1
@@ -101,17 +101,17 @@ Partial Public Class Form1
             Yellow_Flash = 0
         End If
         If Clb_PatoCommand.GetItemChecked(8) Then
-            Red_Flash = 1
+            Green_Flash = 1
         Else
-            Red_Flash = 0
+            Green_Flash = 0
         End If
 
         Dim commandH As Integer
         Dim commandL As Integer
         ' The "0011" prefix keeps each byte in 48..63, a printable character from "0" to "?". For
-        ' example, red and blue flashing gives "00111001" = 57, which is "9".
-        commandH = Convert.ToString(Convert.ToInt32("0011" & Red_Flash & Yellow_Flash & Green_Flash & Blue_Flash, 2), 10)
-        commandL = Convert.ToString(Convert.ToInt32("0011" & Red & Yellow & Green & Blue, 2), 10)
+        ' example, green flashing with the second alarm gives "00111001" = 57, which is "9".
+        commandH = Convert.ToString(Convert.ToInt32("0011" & Green_Flash & Yellow_Flash & Red_Flash & Alarm2, 2), 10)
+        commandL = Convert.ToString(Convert.ToInt32("0011" & Alarm1 & Green & Yellow & Red, 2), 10)
 
         ' With nothing checked, the command uses mode "0" instead of sending two "0" bytes.
         If commandH = 48 And commandL = 48 Then

@@ -23,7 +23,7 @@ Partial Public Class Form1
         Try
 
             '外部出力ファイル作成
-            MakeLogfile()
+            WriteDxfFiles()
 
             'グラフ描画
             MonitorPlot(Pv_SettingView)
@@ -35,7 +35,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub MakeLogfile()
+    Private Sub WriteDxfFiles()
 
         '外部出力用ファイル格納場所確認
         If Directory.Exists(AppDomain.CurrentDomain.BaseDirectory & "\DXF") = False Then
@@ -61,8 +61,8 @@ Partial Public Class Form1
         Dim swE As New System.IO.StreamWriter(Application.StartupPath & "\DXF\TEXT.txt", False, sjisEnc)
 
         'グラフ表示サイズ取得用
-        Dim DXFForm As New List(Of Double)
-        Dim DXFFormTS As New List(Of Double)
+        Dim DXFX As New List(Of Double)
+        Dim DXFY As New List(Of Double)
 
         'LINE
         '直線　LINEを書き込み
@@ -87,13 +87,13 @@ Partial Public Class Form1
             swA.Write(String.Concat("#", cr.Name.Substring(2)))
             swA.Write(vbCrLf)
 
-            ' DXFForm collects drawing X and DXFFormTS drawing Y, and the extents below store X
+            ' DXFX collects drawing X and DXFY drawing Y, and the extents below store X
             ' values in the Y fields and Y values in the X fields. Both lists grow in step, so
             ' index z pairs the two coordinates of one point.
-            DXFForm.Add(Math.Floor(doclin.StartPoint.X * 1000) / 1000)
-            DXFFormTS.Add(Math.Floor(doclin.StartPoint.Y * 1000) / 1000)
-            DXFForm.Add(Math.Floor(doclin.EndPoint.X * 1000) / 1000)
-            DXFFormTS.Add(Math.Floor(doclin.EndPoint.Y * 1000) / 1000)
+            DXFX.Add(Math.Floor(doclin.StartPoint.X * 1000) / 1000)
+            DXFY.Add(Math.Floor(doclin.StartPoint.Y * 1000) / 1000)
+            DXFX.Add(Math.Floor(doclin.EndPoint.X * 1000) / 1000)
+            DXFY.Add(Math.Floor(doclin.EndPoint.Y * 1000) / 1000)
         Next
         '書き込みファイルを閉じる
         swA.Close()
@@ -116,8 +116,8 @@ Partial Public Class Form1
 
             ' Only the circle's center goes into the extents, so the radius is covered only as far
             ' as the 10-unit margin reaches.
-            DXFForm.Add(Math.Floor(doccir.Center.X * 1000) / 1000)
-            DXFFormTS.Add(Math.Floor(doccir.Center.Y * 1000) / 1000)
+            DXFX.Add(Math.Floor(doccir.Center.X * 1000) / 1000)
+            DXFY.Add(Math.Floor(doccir.Center.Y * 1000) / 1000)
         Next
         '書き込みファイルを閉じる
         swB.Close()
@@ -144,8 +144,8 @@ Partial Public Class Form1
                 swC.Write(String.Concat("#", cr.Name.Substring(2)))
                 swC.Write(vbCrLf)
 
-                DXFForm.Add(Math.Floor(docpoly.Vertexes(q).Position.X * 1000) / 1000)
-                DXFFormTS.Add(Math.Floor(docpoly.Vertexes(q).Position.Y * 1000) / 1000)
+                DXFX.Add(Math.Floor(docpoly.Vertexes(q).Position.X * 1000) / 1000)
+                DXFY.Add(Math.Floor(docpoly.Vertexes(q).Position.Y * 1000) / 1000)
             Next
         Next
 
@@ -155,24 +155,24 @@ Partial Public Class Form1
         'ARC
         '弧　ARCを書き込み
         For Each docarc As Arc In doc.Entities.Arcs
-            Dim centerAngle As Double
+            Dim quarterAngle As Double
             Dim halfAngle As Double
-            Dim quartarAngle As Double
+            Dim threeQuarterAngle As Double
 
             ' Angles are in degrees. A start not below the end means the arc passes through 0°, so
             ' 360 is added to the span. Example: start 300 and end 60 give a 120° span, with
             ' points at 330, 360 and 390 (the same as 30). Equal angles give a full 360° span.
             If docarc.StartAngle >= docarc.EndAngle Then
-                centerAngle = (docarc.EndAngle + 360 - docarc.StartAngle) / 4 + docarc.StartAngle
+                quarterAngle = (docarc.EndAngle + 360 - docarc.StartAngle) / 4 + docarc.StartAngle
                 halfAngle = (docarc.EndAngle + 360 - docarc.StartAngle) / 2 + docarc.StartAngle
-                quartarAngle = (docarc.EndAngle + 360 - docarc.StartAngle) * 3 / 4 + docarc.StartAngle
+                threeQuarterAngle = (docarc.EndAngle + 360 - docarc.StartAngle) * 3 / 4 + docarc.StartAngle
 
             Else
-                ' centerAngle sits at a quarter of the span, halfAngle at half and quartarAngle at
+                ' quarterAngle sits at a quarter of the span, halfAngle at half and threeQuarterAngle at
                 ' three quarters, so each row holds five points from start to end.
-                centerAngle = (docarc.EndAngle - docarc.StartAngle) / 4 + docarc.StartAngle
+                quarterAngle = (docarc.EndAngle - docarc.StartAngle) / 4 + docarc.StartAngle
                 halfAngle = (docarc.EndAngle - docarc.StartAngle) / 2 + docarc.StartAngle
-                quartarAngle = (docarc.EndAngle - docarc.StartAngle) * 3 / 4 + docarc.StartAngle
+                threeQuarterAngle = (docarc.EndAngle - docarc.StartAngle) * 3 / 4 + docarc.StartAngle
 
             End If
 
@@ -180,17 +180,17 @@ Partial Public Class Form1
             swD.Write(",")
             swD.Write(Math.Round((docarc.Center.Y + docarc.Radius * Math.Sin(docarc.StartAngle * Math.PI / 180)), 3))
             swD.Write(",")
-            swD.Write(Math.Round((docarc.Center.X + docarc.Radius * Math.Cos(centerAngle * Math.PI / 180)), 3))
+            swD.Write(Math.Round((docarc.Center.X + docarc.Radius * Math.Cos(quarterAngle * Math.PI / 180)), 3))
             swD.Write(",")
-            swD.Write(Math.Round((docarc.Center.Y + docarc.Radius * Math.Sin(centerAngle * Math.PI / 180)), 3))
+            swD.Write(Math.Round((docarc.Center.Y + docarc.Radius * Math.Sin(quarterAngle * Math.PI / 180)), 3))
             swD.Write(",")
             swD.Write(Math.Round((docarc.Center.X + docarc.Radius * Math.Cos(halfAngle * Math.PI / 180)), 3))
             swD.Write(",")
             swD.Write(Math.Round((docarc.Center.Y + docarc.Radius * Math.Sin(halfAngle * Math.PI / 180)), 3))
             swD.Write(",")
-            swD.Write(Math.Round((docarc.Center.X + docarc.Radius * Math.Cos(quartarAngle * Math.PI / 180)), 3))
+            swD.Write(Math.Round((docarc.Center.X + docarc.Radius * Math.Cos(threeQuarterAngle * Math.PI / 180)), 3))
             swD.Write(",")
-            swD.Write(Math.Round((docarc.Center.Y + docarc.Radius * Math.Sin(quartarAngle * Math.PI / 180)), 3))
+            swD.Write(Math.Round((docarc.Center.Y + docarc.Radius * Math.Sin(threeQuarterAngle * Math.PI / 180)), 3))
             swD.Write(",")
             swD.Write(Math.Round((docarc.Center.X + docarc.Radius * Math.Cos(docarc.EndAngle * Math.PI / 180)), 3))
             swD.Write(",")
@@ -204,8 +204,8 @@ Partial Public Class Form1
             swD.Write(vbCrLf)
 
             ' Only the arc's center goes into the extents, not the five written points.
-            DXFForm.Add(Math.Round(docarc.Center.X, 3))
-            DXFFormTS.Add(Math.Round(docarc.Center.Y, 3))
+            DXFX.Add(Math.Round(docarc.Center.X, 3))
+            DXFY.Add(Math.Round(docarc.Center.Y, 3))
         Next
 
         '書き込みファイルを閉じる
@@ -239,8 +239,8 @@ Partial Public Class Form1
             swE.Write(String.Concat("#", cr.Name.Substring(2)))
             swE.Write(vbCrLf)
 
-            DXFForm.Add(Math.Round(doctext.Position.X, 3))
-            DXFFormTS.Add(Math.Round(doctext.Position.Y, 3))
+            DXFX.Add(Math.Round(doctext.Position.X, 3))
+            DXFY.Add(Math.Round(doctext.Position.Y, 3))
 
         Next
 
@@ -249,37 +249,37 @@ Partial Public Class Form1
 
 
         'DXF内に存在するグラフ表示サイズ
-        Dim DXFForm_Max As Double
-        Dim DXFFormTS_Max As Double
-        Dim DXFForm_Min As Double
-        Dim DXFFormTS_Min As Double
+        Dim DXFX_Max As Double
+        Dim DXFY_Max As Double
+        Dim DXFX_Min As Double
+        Dim DXFY_Min As Double
 
         ' Each extent gets a 10-unit margin rounded outward: a max of 123.4 gives 134 and a min of
         ' 5.2 gives -5. With no entities the lists are empty and the extents are taken around 0.
-        DXFForm_Max = DXFForm.DefaultIfEmpty().Max + 10
-        Txt_DXFYmax.Text = Math.Ceiling(DXFForm_Max)
-        appSettings.DXFYmax = Math.Ceiling(DXFForm_Max)
-        DXFFormTS_Max = DXFFormTS.DefaultIfEmpty().Max + 10
-        Txt_DXFXmax.Text = Math.Ceiling(DXFFormTS_Max)
-        appSettings.DXFXmax = Math.Ceiling(DXFFormTS_Max)
-        DXFForm_Min = DXFForm.DefaultIfEmpty().Min - 10
-        Txt_DXFYmin.Text = Math.Floor(DXFForm_Min)
-        appSettings.DXFYmin = Math.Floor(DXFForm_Min)
-        DXFFormTS_Min = DXFFormTS.DefaultIfEmpty().Min - 10
-        Txt_DXFXmin.Text = Math.Floor(DXFFormTS_Min)
-        appSettings.DXFXmin = Math.Floor(DXFFormTS_Min)
+        DXFX_Max = DXFX.DefaultIfEmpty().Max + 10
+        Txt_DXFYmax.Text = Math.Ceiling(DXFX_Max)
+        appSettings.DXFYmax = Math.Ceiling(DXFX_Max)
+        DXFY_Max = DXFY.DefaultIfEmpty().Max + 10
+        Txt_DXFXmax.Text = Math.Ceiling(DXFY_Max)
+        appSettings.DXFXmax = Math.Ceiling(DXFY_Max)
+        DXFX_Min = DXFX.DefaultIfEmpty().Min - 10
+        Txt_DXFYmin.Text = Math.Floor(DXFX_Min)
+        appSettings.DXFYmin = Math.Floor(DXFX_Min)
+        DXFY_Min = DXFY.DefaultIfEmpty().Min - 10
+        Txt_DXFXmin.Text = Math.Floor(DXFY_Min)
+        appSettings.DXFXmin = Math.Floor(DXFY_Min)
 
         'DXF内に存在する「遠点を原点とした軸角度を生かしたオフセット座標」
         Dim LocalY As New List(Of Double)
         Dim LocalX As New List(Of Double)
 
-        For z As Integer = 0 To DXFForm.Count - 1
+        For z As Integer = 0 To DXFX.Count - 1
             ' The text boxes are converted to Double implicitly, so non-numeric text throws
             ' InvalidCastException here. Each point is shifted to the local origin and rotated by
             ' the local angle, keeping the swapped axes. With angle 0, LocalY equals dy and LocalX
             ' equals dx. With 90°, a point 5 units along dy lands at LocalX 5.
-            Dim dx As Double = DXFFormTS(z) - Txt_LocalX.Text
-            Dim dy As Double = DXFForm(z) - Txt_LocalY.Text
+            Dim dx As Double = DXFY(z) - Txt_LocalX.Text
+            Dim dy As Double = DXFX(z) - Txt_LocalY.Text
             Dim x1 As Double = Math.Cos(Txt_LocalAngle.Text * Math.PI / 180) * dy - Math.Sin(Txt_LocalAngle.Text * Math.PI / 180) * dx
             Dim y1 As Double = Math.Sin(Txt_LocalAngle.Text * Math.PI / 180) * dy + Math.Cos(Txt_LocalAngle.Text * Math.PI / 180) * dx
             LocalY.Add(Math.Round(x1, 3))
@@ -296,8 +296,8 @@ Partial Public Class Form1
         appSettings.DXFLocalXmin = Math.Floor(LocalX.DefaultIfEmpty().Min - 10)
 
         '不要なリスト等を削除
-        DXFForm.Clear()
-        DXFFormTS.Clear()
+        DXFX.Clear()
+        DXFY.Clear()
         LocalY.Clear()
         LocalX.Clear()
 
@@ -651,7 +651,7 @@ Partial Public Class Form1
         End Select
 
         'パトランプ　初期設定メッセージ
-        BeginInvoke(New Action(AddressOf Check0))
+        BeginInvoke(New Action(AddressOf MakePatoCommand))
 
     End Sub
 

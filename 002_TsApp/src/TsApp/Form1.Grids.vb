@@ -237,7 +237,7 @@ Partial Public Class Form1
     Private Sub Btn_LocalOK_Click(sender As Object, e As EventArgs) Handles Btn_LocalOK.Click
         Try
             Rbt_Local.Checked = True
-            MakeLogfile()
+            WriteDxfFiles()
             MonitorPlot(Pv_SettingView)
             MonitorPlot(Pv_Main)
         Catch ex As ArgumentException

@@ -21,19 +21,18 @@ Partial Public Class Form1
         arc.InterpolationAlgorithm = InterpolationAlgorithms.CanonicalSpline
 
         ' Exact, case-sensitive match: pure white or black from the file is replaced by dxfColor.
-        ' Substring(0) returns the whole field.
-        If values(10).Substring(0) = "#FFFFFF" Or values(10).Substring(0) = "#ffffff" Or values(10).Substring(0) = "#000000" Then
+        If values(10) = "#FFFFFF" Or values(10) = "#ffffff" Or values(10) = "#000000" Then
             arc.Color = ToOxyColor(dxfColor)
         Else
-            arc.Color = ToOxyColor(ColorTranslator.FromHtml(values(10).Substring(0)))
+            arc.Color = ToOxyColor(ColorTranslator.FromHtml(values(10)))
         End If
         If Rbt_Nup.Checked Then
             arc.Points.AddRange({
-                New DataPoint(CDbl(values(0).Substring(0)), CDbl(values(1).Substring(0))),
-                New DataPoint(CDbl(values(2).Substring(0)), CDbl(values(3).Substring(0))),
-                New DataPoint(CDbl(values(4).Substring(0)), CDbl(values(5).Substring(0))),
-                New DataPoint(CDbl(values(6).Substring(0)), CDbl(values(7).Substring(0))),
-                New DataPoint(CDbl(values(8).Substring(0)), CDbl(values(9).Substring(0)))
+                New DataPoint(CDbl(values(0)), CDbl(values(1))),
+                New DataPoint(CDbl(values(2)), CDbl(values(3))),
+                New DataPoint(CDbl(values(4)), CDbl(values(5))),
+                New DataPoint(CDbl(values(6)), CDbl(values(7))),
+                New DataPoint(CDbl(values(8)), CDbl(values(9)))
                 })
         Else
 
@@ -41,24 +40,24 @@ Partial Public Class Form1
             ' Txt_LocalX. It then rotates the pair counterclockwise by Txt_LocalAngle degrees, so
             ' the first value becomes the horizontal plot coordinate. Example: angle 90, diffY=1,
             ' diffX=0 gives (0, 1).
-            Dim diffY_1 As Double = (CDbl(values(0).Substring(0)) - CDbl(Txt_LocalY.Text))
-            Dim diffX_1 As Double = (CDbl(values(1).Substring(0)) - CDbl(Txt_LocalX.Text))
+            Dim diffY_1 As Double = (CDbl(values(0)) - CDbl(Txt_LocalY.Text))
+            Dim diffX_1 As Double = (CDbl(values(1)) - CDbl(Txt_LocalX.Text))
             Dim rotatedX_1 As Double = Math.Cos(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffY_1 - Math.Sin(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffX_1
             Dim rotatedY_1 As Double = Math.Sin(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffY_1 + Math.Cos(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffX_1
-            Dim diffY_2 As Double = (CDbl(values(2).Substring(0)) - CDbl(Txt_LocalY.Text))
-            Dim diffX_2 As Double = (CDbl(values(3).Substring(0)) - CDbl(Txt_LocalX.Text))
+            Dim diffY_2 As Double = (CDbl(values(2)) - CDbl(Txt_LocalY.Text))
+            Dim diffX_2 As Double = (CDbl(values(3)) - CDbl(Txt_LocalX.Text))
             Dim rotatedX_2 As Double = Math.Cos(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffY_2 - Math.Sin(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffX_2
             Dim rotatedY_2 As Double = Math.Sin(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffY_2 + Math.Cos(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffX_2
-            Dim diffY_3 As Double = (CDbl(values(4).Substring(0)) - CDbl(Txt_LocalY.Text))
-            Dim diffX_3 As Double = (CDbl(values(5).Substring(0)) - CDbl(Txt_LocalX.Text))
+            Dim diffY_3 As Double = (CDbl(values(4)) - CDbl(Txt_LocalY.Text))
+            Dim diffX_3 As Double = (CDbl(values(5)) - CDbl(Txt_LocalX.Text))
             Dim rotatedX_3 As Double = Math.Cos(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffY_3 - Math.Sin(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffX_3
             Dim rotatedY_3 As Double = Math.Sin(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffY_3 + Math.Cos(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffX_3
-            Dim diffY_4 As Double = (CDbl(values(6).Substring(0)) - CDbl(Txt_LocalY.Text))
-            Dim diffX_4 As Double = (CDbl(values(7).Substring(0)) - CDbl(Txt_LocalX.Text))
+            Dim diffY_4 As Double = (CDbl(values(6)) - CDbl(Txt_LocalY.Text))
+            Dim diffX_4 As Double = (CDbl(values(7)) - CDbl(Txt_LocalX.Text))
             Dim rotatedX_4 As Double = Math.Cos(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffY_4 - Math.Sin(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffX_4
             Dim rotatedY_4 As Double = Math.Sin(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffY_4 + Math.Cos(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffX_4
-            Dim diffY_5 As Double = (CDbl(values(8).Substring(0)) - CDbl(Txt_LocalY.Text))
-            Dim diffX_5 As Double = (CDbl(values(9).Substring(0)) - CDbl(Txt_LocalX.Text))
+            Dim diffY_5 As Double = (CDbl(values(8)) - CDbl(Txt_LocalY.Text))
+            Dim diffX_5 As Double = (CDbl(values(9)) - CDbl(Txt_LocalX.Text))
             Dim rotatedX_5 As Double = Math.Cos(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffY_5 - Math.Sin(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffX_5
             Dim rotatedY_5 As Double = Math.Sin(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffY_5 + Math.Cos(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffX_5
             arc.Points.AddRange({
@@ -90,7 +89,7 @@ Partial Public Class Form1
                     Dim values As String() = reader.ReadLine.Split(","c)
                     Dim txtAnnotation As New TextAnnotation With {
                         .Font = "HG創英角ｺﾞｼｯｸUB", 'フォント
-                        .Text = values(0).Substring(0), '文字
+                        .Text = values(0), '文字
                         .FontSize = CDbl(Nud_DXFtxtFontSize.Value),
                         .TextHorizontalAlignment = OxyPlot.HorizontalAlignment.Center,
                         .TextVerticalAlignment = OxyPlot.VerticalAlignment.Middle,
@@ -98,23 +97,23 @@ Partial Public Class Form1
                     }
                     ' White or black in the file is replaced by dxfColor; this check also accepts
                     ' lowercase white.
-                    If values(5).Substring(0) = "#FFFFFF" Or values(5).Substring(0) = "#ffffff" Or values(5).Substring(0) = "#000000" Then
+                    If values(5) = "#FFFFFF" Or values(5) = "#ffffff" Or values(5) = "#000000" Then
                         txtAnnotation.TextColor = ToOxyColor(dxfColor)
                     Else
-                        txtAnnotation.TextColor = ToOxyColor(ColorTranslator.FromHtml(values(5).Substring(0)))
+                        txtAnnotation.TextColor = ToOxyColor(ColorTranslator.FromHtml(values(5)))
                     End If
                     If Rbt_Nup.Checked Then
-                        txtAnnotation.TextPosition = New DataPoint(CDbl(values(1).Substring(0)), CDbl(values(2).Substring(0)))
-                        txtAnnotation.TextRotation = -CDbl(values(3).Substring(0))
+                        txtAnnotation.TextPosition = New DataPoint(CDbl(values(1)), CDbl(values(2)))
+                        txtAnnotation.TextRotation = -CDbl(values(3))
                     Else
-                        Dim diffY_1 As Double = (CDbl(values(1).Substring(0)) - CDbl(Txt_LocalY.Text))
-                        Dim diffX_1 As Double = (CDbl(values(2).Substring(0)) - CDbl(Txt_LocalX.Text))
+                        Dim diffY_1 As Double = (CDbl(values(1)) - CDbl(Txt_LocalY.Text))
+                        Dim diffX_1 As Double = (CDbl(values(2)) - CDbl(Txt_LocalX.Text))
                         Dim rotatedX_1 As Double = Math.Cos(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffY_1 - Math.Sin(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffX_1
                         Dim rotatedY_1 As Double = Math.Sin(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffY_1 + Math.Cos(CDbl(Txt_LocalAngle.Text) * Math.PI / 180) * diffX_1
                         txtAnnotation.TextPosition = New DataPoint(rotatedX_1, rotatedY_1)
                         ' The file angle is negated, and local mode also subtracts Txt_LocalAngle
                         ' so labels turn with the rotated positions.
-                        txtAnnotation.TextRotation = -CDbl(values(3).Substring(0)) - CDbl(Txt_LocalAngle.Text)
+                        txtAnnotation.TextRotation = -CDbl(values(3)) - CDbl(Txt_LocalAngle.Text)
                     End If
 
                     PlotModelName.Annotations.Add(txtAnnotation)
@@ -126,13 +125,13 @@ Partial Public Class Form1
     Private Sub Hosen(PlotModelName As PlotModel, dxfColor As Color)
 
         Dim X_N, Y_N, X_L, Y_L, slope, intercept As Double
-        Dim Distance_ As Double
+        Dim cellValue As Double
         ' Lbl_idx must hold a valid row index, since CInt and Rows(idx) throw otherwise.
         Dim idx As Integer = CInt(Lbl_idx.Text)
         Dim X1, Y1, X2, Y2 As Double
         For colNo As Integer = 1 To 4
             ' Nothing is drawn unless cells 1 to 4, both points, of the row parse as numbers.
-            If Not Double.TryParse(Dgv_Hosen.Rows(idx).Cells(colNo).Value, Distance_) Then
+            If Not Double.TryParse(Dgv_Hosen.Rows(idx).Cells(colNo).Value, cellValue) Then
                 Exit Sub
             End If
         Next
@@ -240,9 +239,9 @@ Partial Public Class Form1
         Dim idx As Integer = CInt(Lbl_idx.Text)
         Dim X1, Y1, X2, Y2 As Double
         Dim X_N, Y_N, X_L, Y_L As Double
-        Dim Distance_ As Double
+        Dim cellValue As Double
         For colNo As Integer = 1 To 5
-            If Not Double.TryParse(Dgv_Hosen.Rows(idx).Cells(colNo).Value, Distance_) Then
+            If Not Double.TryParse(Dgv_Hosen.Rows(idx).Cells(colNo).Value, cellValue) Then
                 Exit Sub
             End If
         Next
@@ -334,18 +333,17 @@ Partial Public Class Form1
     ' 2点を通過する直線に対して任意点から下ろした垂線の長さを求める関数
     Public Shared Function GetPerpendicularDistanceToLineFromPoint(ByVal point As PointF, ByVal pointA As PointF, ByVal pointB As PointF) As Double
         ' Finds the foot of the perpendicular on line AB written as m*x - y + c = 0. Here m is the
-        ' slope of AB (held in slopePerpendicular) and dx = -1 is the y coefficient. Example:
+        ' slope of AB and yCoefficient = -1 is the y coefficient. Example:
         ' A=(0,0), B=(2,2) and point (2,0) give foot (1,1) and distance 1.414. If A and B share an
         ' X, the slope is infinite, so the distance is the difference in X.
         If pointB.X = pointA.X Then Return Math.Abs(point.X - pointA.X)
         Dim slopeAB As Double = (pointB.Y - pointA.Y) / (pointB.X - pointA.X) ' 直線ABの傾き
-        Dim slopePerpendicular As Double = slopeAB
-        Dim dx As Double = -1
-        Dim interceptPerpendicular As Double = pointA.Y - slopeAB * pointA.X ' 直線ABの切片
+        Dim yCoefficient As Double = -1
+        Dim interceptAB As Double = pointA.Y - slopeAB * pointA.X ' 直線ABの切片
 
         ' 垂線の足の座標を計算
-        Dim perpendicularX As Double = (dx * (dx * point.X - slopePerpendicular * point.Y) - slopePerpendicular * interceptPerpendicular) / (slopePerpendicular ^ 2 + dx ^ 2)
-        Dim perpendicularY As Double = (slopePerpendicular * (-dx * point.X + slopePerpendicular * point.Y) - dx * interceptPerpendicular) / (slopePerpendicular ^ 2 + dx ^ 2)
+        Dim perpendicularX As Double = (yCoefficient * (yCoefficient * point.X - slopeAB * point.Y) - slopeAB * interceptAB) / (slopeAB ^ 2 + yCoefficient ^ 2)
+        Dim perpendicularY As Double = (slopeAB * (-yCoefficient * point.X + slopeAB * point.Y) - yCoefficient * interceptAB) / (slopeAB ^ 2 + yCoefficient ^ 2)
 
         Return DistanceBetweenPoints(point, New PointF(perpendicularX, perpendicularY)) ' 垂線の足までの距離を返す
     End Function

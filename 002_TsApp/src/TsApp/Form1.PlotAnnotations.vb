@@ -273,24 +273,24 @@ Partial Public Class Form1
 
         ' Pure white or black is replaced by the text colour so the line does not vanish against
         ' the chart background. The match is on the exact string only.
-        If values(4).Substring(0) = "#FFFFFF" Or values(4).Substring(0) = "#ffffff" Or values(4).Substring(0) = "#000000" Then
+        If values(4) = "#FFFFFF" Or values(4) = "#ffffff" Or values(4) = "#000000" Then
             polyline.Color = ToOxyColor(dxfColor)
         Else
-            polyline.Color = ToOxyColor(ColorTranslator.FromHtml(values(4).Substring(0)))
+            polyline.Color = ToOxyColor(ColorTranslator.FromHtml(values(4)))
         End If
 
         If Rbt_Nup.Checked Then
-            polyline.Points.Add(New DataPoint(values(0).Substring(0), values(1).Substring(0)))
-            polyline.Points.Add(New DataPoint(values(2).Substring(0), values(3).Substring(0)))
+            polyline.Points.Add(New DataPoint(values(0), values(1)))
+            polyline.Points.Add(New DataPoint(values(2), values(3)))
         Else
             ' values(0) and values(2) are offset by local Y, and values(1) and values(3) by local
             ' X, matching the point grid where plot X is survey Y.
-            Dim ax1 = values(0).Substring(0) - Txt_LocalY.Text
-            Dim by1 = values(1).Substring(0) - Txt_LocalX.Text
+            Dim ax1 = values(0) - Txt_LocalY.Text
+            Dim by1 = values(1) - Txt_LocalX.Text
             Dim x1rotate = Math.Cos(Txt_LocalAngle.Text * Math.PI / 180) * ax1 - Math.Sin(Txt_LocalAngle.Text * Math.PI / 180) * by1
             Dim y1rotate = Math.Sin(Txt_LocalAngle.Text * Math.PI / 180) * ax1 + Math.Cos(Txt_LocalAngle.Text * Math.PI / 180) * by1
-            Dim ax2 = values(2).Substring(0) - Txt_LocalY.Text
-            Dim by2 = values(3).Substring(0) - Txt_LocalX.Text
+            Dim ax2 = values(2) - Txt_LocalY.Text
+            Dim by2 = values(3) - Txt_LocalX.Text
             Dim x2rotate = Math.Cos(Txt_LocalAngle.Text * Math.PI / 180) * ax2 - Math.Sin(Txt_LocalAngle.Text * Math.PI / 180) * by2
             Dim y2rotate = Math.Sin(Txt_LocalAngle.Text * Math.PI / 180) * ax2 + Math.Cos(Txt_LocalAngle.Text * Math.PI / 180) * by2
             polyline.Points.Add(New DataPoint(x1rotate, y1rotate))
@@ -304,26 +304,26 @@ Partial Public Class Form1
         ' values(2) is the radius, so width and height are the diameter. For example, a radius of
         ' 1.5 gives 3 in data units.
         Dim circle As New EllipseAnnotation With {
-            .Width = values(2).Substring(0) * 2,
-            .Height = values(2).Substring(0) * 2,
+            .Width = values(2) * 2,
+            .Height = values(2) * 2,
             .StrokeThickness = 1,
             .Fill = OxyColors.Transparent
         }
 
         ' For circles the colour is in values(3), and white or black is replaced in the same way
         ' as for lines.
-        If values(3).Substring(0) = "#FFFFFF" Or values(3).Substring(0) = "#ffffff" Or values(3).Substring(0) = "#000000" Then
+        If values(3) = "#FFFFFF" Or values(3) = "#ffffff" Or values(3) = "#000000" Then
             circle.Stroke = ToOxyColor(dxfColor)
         Else
-            circle.Stroke = ToOxyColor(ColorTranslator.FromHtml(values(3).Substring(0)))
+            circle.Stroke = ToOxyColor(ColorTranslator.FromHtml(values(3)))
         End If
 
         If Rbt_Nup.Checked Then
-            circle.X = values(0).Substring(0)
-            circle.Y = values(1).Substring(0)
+            circle.X = values(0)
+            circle.Y = values(1)
         Else
-            Dim ax = values(0).Substring(0) - Txt_LocalY.Text
-            Dim by = values(1).Substring(0) - Txt_LocalX.Text
+            Dim ax = values(0) - Txt_LocalY.Text
+            Dim by = values(1) - Txt_LocalX.Text
             Dim xrotate = Math.Cos(Txt_LocalAngle.Text * Math.PI / 180) * ax - Math.Sin(Txt_LocalAngle.Text * Math.PI / 180) * by
             Dim yrotate = Math.Sin(Txt_LocalAngle.Text * Math.PI / 180) * ax + Math.Cos(Txt_LocalAngle.Text * Math.PI / 180) * by
             circle.X = xrotate
