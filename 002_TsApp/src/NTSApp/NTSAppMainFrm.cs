@@ -387,9 +387,9 @@ namespace NTSApp
                     string[] strs = pt.Split(new char[] { ',' });
                     if (strs.Length > 4)
                     {
-                        string pt2 = StringUtil.StrMatchHandle(strs[0], 10);
+                        string ptName = StringUtil.StrMatchHandle(strs[0], 10);
                         string code = StringUtil.StrMatchHandle(strs[4], 10);
-                        string rt = pt2 + "," + strs[1] + "," + strs[2] + "," + strs[3] + "," + code + "\r";
+                        string rt = ptName + "," + strs[1] + "," + strs[2] + "," + strs[3] + "," + code + "\r";
                         list.Add(rt);
                     }
                 }
@@ -451,14 +451,14 @@ namespace NTSApp
             // "B" give numbers 1 and 2, and the blank line uses no number. Each code goes through
             // StrMatchHandle with width 10 and ends with "\r".
             List<string> list = new List<string>();
-            int codeDQ = 1;
+            int codeNumber = 1;
             foreach (string code in codeList)
             {
                 if (!StringUtil.IsStringEmpty(code))
                 {
-                    string rt = codeDQ.ToString() + "," + StringUtil.StrMatchHandle(code, 10) + "\r";
+                    string rt = codeNumber.ToString() + "," + StringUtil.StrMatchHandle(code, 10) + "\r";
                     list.Add(rt);
-                    codeDQ++;
+                    codeNumber++;
                 }
             }
             return list;
@@ -924,7 +924,7 @@ namespace NTSApp
                 // 310 files are written with fill byte 32, and 330RM files with 0. Each save
                 // passes the same length as the open handler for that format (310: PTS 64, HAL 44,
                 // VCL 24, LIB 16). The two must stay equal.
-                SaveFileHelper(Config.AppPath + "\\" + "Config\\Position\\Position_310.xml", "*.PTS|*.PTS", list, 64, 32);
+                SaveFileHelper(Config.AppPath + "\\Config\\Position\\Position_310.xml", "*.PTS|*.PTS", list, 64, 32);
             }
             catch (Exception)
             {
@@ -976,7 +976,7 @@ namespace NTSApp
                     codeVO_310.AHex = 0x0A;
                     list.Add(codeVO_310);
                 }
-                SaveFileHelper(Config.AppPath + "\\" + "Config\\Position\\Position_310.xml", "*.LIB|*.LIB", list, 16, 32);
+                SaveFileHelper(Config.AppPath + "\\Config\\Position\\Position_310.xml", "*.LIB|*.LIB", list, 16, 32);
             }
             catch (Exception)
             {
@@ -1029,7 +1029,7 @@ namespace NTSApp
                     }
                     list.Add(halignVO_310);
                 }
-                SaveFileHelper(Config.AppPath + "\\" + "Config\\Position\\Position_310.xml", "*.HAL|*.HAL", list, 44, 32);
+                SaveFileHelper(Config.AppPath + "\\Config\\Position\\Position_310.xml", "*.HAL|*.HAL", list, 44, 32);
             }
             catch (Exception)
             {
@@ -1061,7 +1061,7 @@ namespace NTSApp
 
                     list.Add(valignVO_310);
                 }
-                SaveFileHelper(Config.AppPath + "\\" + "Config\\Position\\Position_310.xml", "*.VCL|*.VCL", list, 24, 32);
+                SaveFileHelper(Config.AppPath + "\\Config\\Position\\Position_310.xml", "*.VCL|*.VCL", list, 24, 32);
             }
             catch (Exception)
             {
@@ -1099,7 +1099,7 @@ namespace NTSApp
                     list.Add(p330RM);
                 }
                 // Length 64 and fill byte 0 match the 330RM PTS open handler.
-                string fileName = SaveFileHelper(Config.AppPath + "\\" + "Config\\Position\\Position_330RM.xml", "*.PTS|*.PTS", list, 64, (byte)0);
+                string fileName = SaveFileHelper(Config.AppPath + "\\Config\\Position\\Position_330RM.xml", "*.PTS|*.PTS", list, 64, 0);
                 // The companion name is the saved name with its extension changed to RAW, so
                 // "JOB1.PTS" and "job1.pts" give "JOB1.RAW" and "job1.RAW".
                 string newName = Path.ChangeExtension(fileName, "RAW");
@@ -1189,7 +1189,7 @@ namespace NTSApp
                     }
                     list.Add(halignVO_330RM);
                 }
-                SaveFileHelper(Config.AppPath + "\\" + "Config\\Position\\Position_330RM.xml", "*.HAL|*.HAL", list, 64, (byte)0);
+                SaveFileHelper(Config.AppPath + "\\Config\\Position\\Position_330RM.xml", "*.HAL|*.HAL", list, 64, 0);
             }
             catch (Exception)
             {
@@ -1224,7 +1224,7 @@ namespace NTSApp
                     valignVO_330RM.D2 = Double.Parse(strs[2]);
                     list.Add(valignVO_330RM);
                 }
-                SaveFileHelper(Config.AppPath + "\\" + "Config\\Position\\Position_330RM.xml", "*.VCL|*.VCL", list, 32, (byte)0);
+                SaveFileHelper(Config.AppPath + "\\Config\\Position\\Position_330RM.xml", "*.VCL|*.VCL", list, 32, 0);
             }
             catch (Exception)
             {
@@ -1255,7 +1255,7 @@ namespace NTSApp
 
                     list.Add(codeVO_330RM);
                 }
-                SaveFileHelper(Config.AppPath + "\\" + "Config\\Position\\Position_330RM.xml", "*.COD|*.COD", list, 16, (byte)0);
+                SaveFileHelper(Config.AppPath + "\\Config\\Position\\Position_330RM.xml", "*.COD|*.COD", list, 16, 0);
             }
             catch (Exception)
             {
@@ -1633,43 +1633,43 @@ namespace NTSApp
                 // Sight angle and coordinate records add no rows.
                 StringBuilder str = new StringBuilder();
 
-                string dd = null;
-                double bs1 = 0f;
-                string dd2 = null;
-                double ds1 = 0f;
+                string stationName = null;
+                double instrumentHeight = 0;
+                string backSightName = null;
+                double backSightHor = 0;
                 foreach (IDataDO data in dataList)
                 {
                     if (data is RAWStationDO)
                     {
                         RAWStationDO stationDO = data as RAWStationDO;
-                        dd = stationDO.PointName;
-                        bs1 = stationDO.InstrumentHeight;
+                        stationName = stationDO.PointName;
+                        instrumentHeight = stationDO.InstrumentHeight;
                     }
                     if (data is RAWDistanceDO_BS)
                     {
                         RAWDistanceDO_BS distanceDO = data as RAWDistanceDO_BS;
-                        dd2 = distanceDO.PointName;
+                        backSightName = distanceDO.PointName;
 
                         // The backsight's horizontal angle is kept for every following sight row,
                         // until the next BS record replaces it.
-                        ds1 = distanceDO.Hor;
+                        backSightHor = distanceDO.Hor;
                     }
                     if (data is RAWAngleDO_BS)
                     {
                         RAWAngleDO_BS angleDO = data as RAWAngleDO_BS;
-                        dd2 = angleDO.PointName;
+                        backSightName = angleDO.PointName;
 
-                        ds1 = angleDO.Hor;
+                        backSightHor = angleDO.Hor;
                     }
                     if (data is RAWDistanceDO_SS)
                     {
                         RAWDistanceDO_SS ss = data as RAWDistanceDO_SS;
-                        // Before any station or backsight record is read, dd and dd2 are null and
+                        // Before any station or backsight record is read, stationName and backSightName are null and
                         // become empty fields in the row.
-                        string line = dd + "," +
-                            dd2 + "," +
-                            ds1.ToString("0.0000") + "," +
-                            bs1.ToString("0.000") + "," +
+                        string line = stationName + "," +
+                            backSightName + "," +
+                            backSightHor.ToString("0.0000") + "," +
+                            instrumentHeight.ToString("0.000") + "," +
                             ss.PointName + "," +
                             ss.PrismHeight.ToString("0.000") + "," +
                             ss.Sd.ToString("0.000") + "," +
@@ -1797,16 +1797,16 @@ namespace NTSApp
                     // A line shorter than 8 characters makes Substring throw. The catch below
                     // passes that on, so the callers show their error rather than partial data.
                     string rawDataType = str.Substring(0, 8).Trim();
-                    string flag = str.Substring(8);
-                    string[] strs = flag.Split(new char[] { ',' });
+                    string fields = str.Substring(8);
+                    string[] strs = fields.Split(new char[] { ',' });
 
                     // The type of the following line decides what is built. SD gives a distance
                     // record, XYZ a coordinate record and HV an angle record. A BS or SS line
                     // followed by any other type adds nothing.
-                    string str1 = dataList[i + 1];
-                    string rawDataType1 = str1.Substring(0, 8).Trim();
-                    string flag1 = str1.Substring(8);
-                    string[] strs1 = flag1.Split(new char[] { ',' });
+                    string nextStr = dataList[i + 1];
+                    string nextDataType = nextStr.Substring(0, 8).Trim();
+                    string nextFields = nextStr.Substring(8);
+                    string[] nextStrs = nextFields.Split(new char[] { ',' });
 
                     if ("STN".StartsWith(rawDataType))
                     {
@@ -1820,15 +1820,15 @@ namespace NTSApp
 
                         // The station's E, N and Z come from the line after the STN line, in that
                         // order.
-                        rDO.E = Single.Parse(strs1[0]);
-                        rDO.N = Single.Parse(strs1[1]);
-                        rDO.Z = Single.Parse(strs1[2]);
+                        rDO.E = Single.Parse(nextStrs[0]);
+                        rDO.N = Single.Parse(nextStrs[1]);
+                        rDO.Z = Single.Parse(nextStrs[2]);
 
                         list.Add(rDO);
                     }
                     if (rawDataType.StartsWith("BS"))
                     {//后视点
-                        if ("SD".Equals(rawDataType1))
+                        if ("SD".Equals(nextDataType))
                         {
                             //斜距(RAW_DISTANCE)
                             RAWDistanceDO_BS distanceDO_BS = new RAWDistanceDO_BS();
@@ -1842,14 +1842,14 @@ namespace NTSApp
                             // An SD value line lists the vertical angle first, then the horizontal
                             // angle, then the slope distance. Swapping these indexes would swap
                             // the angles in every later export.
-                            distanceDO_BS.Vort = Single.Parse(strs1[0]);
-                            distanceDO_BS.Hor = Single.Parse(strs1[1]);
-                            distanceDO_BS.Sd = Single.Parse(strs1[2]);
+                            distanceDO_BS.Vort = Single.Parse(nextStrs[0]);
+                            distanceDO_BS.Hor = Single.Parse(nextStrs[1]);
+                            distanceDO_BS.Sd = Single.Parse(nextStrs[2]);
 
                             list.Add(distanceDO_BS);
                         }
                         //如果测量数据中包含大地坐标数据时
-                        if ("XYZ".Equals(rawDataType1))
+                        if ("XYZ".Equals(nextDataType))
                         {//后视点坐标
 
                             RAWCoordinateDO_BS coordinateDO_BS = new RAWCoordinateDO_BS();
@@ -1860,13 +1860,13 @@ namespace NTSApp
                             coordinateDO_BS.PrismHeight = Single.Parse(strs[1]);
                             coordinateDO_BS.Code = strs[2];
 
-                            coordinateDO_BS.E = Single.Parse(strs1[0]);
-                            coordinateDO_BS.N = Single.Parse(strs1[1]);
-                            coordinateDO_BS.Z = Single.Parse(strs1[2]);
+                            coordinateDO_BS.E = Single.Parse(nextStrs[0]);
+                            coordinateDO_BS.N = Single.Parse(nextStrs[1]);
+                            coordinateDO_BS.Z = Single.Parse(nextStrs[2]);
 
                             list.Add(coordinateDO_BS);
                         }
-                        if ("HV".Equals(rawDataType1))
+                        if ("HV".Equals(nextDataType))
                         {
                             RAWAngleDO_BS angleDO_BS = new RAWAngleDO_BS();
                             angleDO_BS.Flag = PointType.BACKSIGHT;
@@ -1876,8 +1876,8 @@ namespace NTSApp
                             angleDO_BS.PrismHeight = Single.Parse(strs[1]);
                             angleDO_BS.Code = strs[2];
 
-                            angleDO_BS.Vort = Single.Parse(strs1[0]);
-                            angleDO_BS.Hor = Single.Parse(strs1[1]);
+                            angleDO_BS.Vort = Single.Parse(nextStrs[0]);
+                            angleDO_BS.Hor = Single.Parse(nextStrs[1]);
 
                             list.Add(angleDO_BS);
                         }
@@ -1885,7 +1885,7 @@ namespace NTSApp
                     if (rawDataType.StartsWith("SS"))
                     {
 
-                        if ("SD".Equals(rawDataType1))
+                        if ("SD".Equals(nextDataType))
                         {
                             RAWDistanceDO_SS distanceDO_SS = new RAWDistanceDO_SS();
                             distanceDO_SS.Flag = PointType.SURVEYSIGHT;
@@ -1895,13 +1895,13 @@ namespace NTSApp
                             distanceDO_SS.PrismHeight = Single.Parse(strs[1]);
                             distanceDO_SS.Code = strs[2];
 
-                            distanceDO_SS.Vort = Single.Parse(strs1[0]);
-                            distanceDO_SS.Hor = Single.Parse(strs1[1]);
-                            distanceDO_SS.Sd = Single.Parse(strs1[2]);
+                            distanceDO_SS.Vort = Single.Parse(nextStrs[0]);
+                            distanceDO_SS.Hor = Single.Parse(nextStrs[1]);
+                            distanceDO_SS.Sd = Single.Parse(nextStrs[2]);
 
                             list.Add(distanceDO_SS);
                         }
-                        if ("XYZ".Equals(rawDataType1))
+                        if ("XYZ".Equals(nextDataType))
                         {
 
                             RAWCoordinateDO_SS coordinateDO_SS = new RAWCoordinateDO_SS();
@@ -1912,13 +1912,13 @@ namespace NTSApp
                             coordinateDO_SS.PrismHeight = Single.Parse(strs[1]);
                             coordinateDO_SS.Code = strs[2];
 
-                            coordinateDO_SS.E = Single.Parse(strs1[0]);
-                            coordinateDO_SS.N = Single.Parse(strs1[1]);
-                            coordinateDO_SS.Z = Single.Parse(strs1[2]);
+                            coordinateDO_SS.E = Single.Parse(nextStrs[0]);
+                            coordinateDO_SS.N = Single.Parse(nextStrs[1]);
+                            coordinateDO_SS.Z = Single.Parse(nextStrs[2]);
 
                             list.Add(coordinateDO_SS);
                         }
-                        if ("HV".Equals(rawDataType1))
+                        if ("HV".Equals(nextDataType))
                         {
 
                             RAWAngleDO_SS angleDO_SS = new RAWAngleDO_SS();
@@ -1929,8 +1929,8 @@ namespace NTSApp
                             angleDO_SS.PrismHeight = Single.Parse(strs[1]);
                             angleDO_SS.Code = strs[2];
 
-                            angleDO_SS.Vort = Single.Parse(strs1[0]);
-                            angleDO_SS.Hor = Single.Parse(strs1[1]);
+                            angleDO_SS.Vort = Single.Parse(nextStrs[0]);
+                            angleDO_SS.Hor = Single.Parse(nextStrs[1]);
 
                             list.Add(angleDO_SS);
                         }

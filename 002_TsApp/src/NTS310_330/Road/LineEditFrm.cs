@@ -64,25 +64,25 @@ namespace NTS310_330.Road
 
         private void SetControlsText()
         {
-            Text = ExtendClass.GetValue(Config.LanguageMap, "EditLine", "");
-            tabPage1.Text = ExtendClass.GetValue(Config.LanguageMap, "HAL", "");
-            tabPage2.Text = ExtendClass.GetValue(Config.LanguageMap, "VCL", "");
+            Text = Config.LanguageMap.GetValue("EditLine", "");
+            tabPage1.Text = Config.LanguageMap.GetValue("HAL", "");
+            tabPage2.Text = Config.LanguageMap.GetValue("VCL", "");
 
-            AddBtn.Text = ExtendClass.GetValue(Config.LanguageMap, "Add", "");
-            UpdateBtn.Text = ExtendClass.GetValue(Config.LanguageMap, "Update", "");
-            DelBtn.Text = ExtendClass.GetValue(Config.LanguageMap, "Delete", "");
+            AddBtn.Text = Config.LanguageMap.GetValue("Add", "");
+            UpdateBtn.Text = Config.LanguageMap.GetValue("Update", "");
+            DelBtn.Text = Config.LanguageMap.GetValue("Delete", "");
 
-            AddVclBtn.Text = ExtendClass.GetValue(Config.LanguageMap, "Add", "");
-            UpdateVclBtn.Text = ExtendClass.GetValue(Config.LanguageMap, "Update", "");
-            DeleteVclBtn.Text = ExtendClass.GetValue(Config.LanguageMap, "Delete", "");
+            AddVclBtn.Text = Config.LanguageMap.GetValue("Add", "");
+            UpdateVclBtn.Text = Config.LanguageMap.GetValue("Update", "");
+            DeleteVclBtn.Text = Config.LanguageMap.GetValue("Delete", "");
 
-            OK_Btn.Text = ExtendClass.GetValue(Config.LanguageMap, "OK_Btn", "");
-            CancelBtn.Text = ExtendClass.GetValue(Config.LanguageMap, "Cancel_Btn", "");
-            OKBtn.Text = ExtendClass.GetValue(Config.LanguageMap, "OK_Btn", "");
-            CancelBtn1.Text = ExtendClass.GetValue(Config.LanguageMap, "Cancel_Btn", "");
+            OK_Btn.Text = Config.LanguageMap.GetValue("OK_Btn", "");
+            CancelBtn.Text = Config.LanguageMap.GetValue("Cancel_Btn", "");
+            OKBtn.Text = Config.LanguageMap.GetValue("OK_Btn", "");
+            CancelBtn1.Text = Config.LanguageMap.GetValue("Cancel_Btn", "");
 
-            HalClearBtn.Text = ExtendClass.GetValue(Config.LanguageMap, "Clear_Btn", "");
-            VclClearBtn.Text = ExtendClass.GetValue(Config.LanguageMap, "Clear_Btn", "");
+            HalClearBtn.Text = Config.LanguageMap.GetValue("Clear_Btn", "");
+            VclClearBtn.Text = Config.LanguageMap.GetValue("Clear_Btn", "");
         }
 
         private DataTable InitHalDataTable()
@@ -157,17 +157,17 @@ namespace NTS310_330.Road
             switch (currentHorType)
             {
                 case HorLineItemEnum.Arc:
-                    this.HAL_DataGridView.Columns["LineTypeString"].HeaderCell.Value = ExtendClass.GetValue(Config.LanguageMap, "Type", "");
-                    this.HAL_DataGridView.Columns["data1"].HeaderCell.Value = ExtendClass.GetValue(Config.LanguageMap, "ArcRad", "");
-                    this.HAL_DataGridView.Columns["data2"].HeaderCell.Value = ExtendClass.GetValue(Config.LanguageMap, "ArcLength", "");
+                    this.HAL_DataGridView.Columns["LineTypeString"].HeaderCell.Value = Config.LanguageMap.GetValue("Type", "");
+                    this.HAL_DataGridView.Columns["data1"].HeaderCell.Value = Config.LanguageMap.GetValue("ArcRad", "");
+                    this.HAL_DataGridView.Columns["data2"].HeaderCell.Value = Config.LanguageMap.GetValue("ArcLength", "");
                     this.HAL_DataGridView.Columns["data3"].HeaderCell.Value = "";
                     this.HAL_DataGridView.Columns["data4"].HeaderCell.Value = "";
                     this.HAL_DataGridView.Columns["Uid"].Visible = false;
                     this.HAL_DataGridView.Columns["LineType"].Visible = false;
                     break;
                 case HorLineItemEnum.BeeLine:
-                    this.HAL_DataGridView.Columns["LineTypeString"].HeaderCell.Value = ExtendClass.GetValue(Config.LanguageMap, "Type", "");
-                    this.HAL_DataGridView.Columns["data1"].HeaderCell.Value = ExtendClass.GetValue(Config.LanguageMap, "Length", "");
+                    this.HAL_DataGridView.Columns["LineTypeString"].HeaderCell.Value = Config.LanguageMap.GetValue("Type", "");
+                    this.HAL_DataGridView.Columns["data1"].HeaderCell.Value = Config.LanguageMap.GetValue("Length", "");
                     this.HAL_DataGridView.Columns["data2"].HeaderCell.Value = "";
                     this.HAL_DataGridView.Columns["data3"].HeaderCell.Value = "";
                     this.HAL_DataGridView.Columns["data4"].HeaderCell.Value = "";
@@ -175,20 +175,20 @@ namespace NTS310_330.Road
                     this.HAL_DataGridView.Columns["LineType"].Visible = false;
                     break;
                 case HorLineItemEnum.Spiral:
-                    this.HAL_DataGridView.Columns["LineTypeString"].HeaderCell.Value = ExtendClass.GetValue(Config.LanguageMap, "Type", "");
-                    this.HAL_DataGridView.Columns["data1"].HeaderCell.Value = ExtendClass.GetValue(Config.LanguageMap, "SpParam", "");
-                    this.HAL_DataGridView.Columns["data2"].HeaderCell.Value = ExtendClass.GetValue(Config.LanguageMap, "SpStartRad", "");
-                    this.HAL_DataGridView.Columns["data3"].HeaderCell.Value = ExtendClass.GetValue(Config.LanguageMap, "SpEndRad", "");
+                    this.HAL_DataGridView.Columns["LineTypeString"].HeaderCell.Value = Config.LanguageMap.GetValue("Type", "");
+                    this.HAL_DataGridView.Columns["data1"].HeaderCell.Value = Config.LanguageMap.GetValue("SpParam", "");
+                    this.HAL_DataGridView.Columns["data2"].HeaderCell.Value = Config.LanguageMap.GetValue("SpStartRad", "");
+                    this.HAL_DataGridView.Columns["data3"].HeaderCell.Value = Config.LanguageMap.GetValue("SpEndRad", "");
                     this.HAL_DataGridView.Columns["data4"].HeaderCell.Value = "";
                     this.HAL_DataGridView.Columns["Uid"].Visible = false;
                     this.HAL_DataGridView.Columns["LineType"].Visible = false;
                     break;
                 case HorLineItemEnum.Start:
-                    this.HAL_DataGridView.Columns["LineTypeString"].HeaderCell.Value = ExtendClass.GetValue(Config.LanguageMap, "Type", "");
-                    this.HAL_DataGridView.Columns["data1"].HeaderCell.Value = ExtendClass.GetValue(Config.LanguageMap, "StartMile", "");
-                    this.HAL_DataGridView.Columns["data2"].HeaderCell.Value = ExtendClass.GetValue(Config.LanguageMap, "N", "");
-                    this.HAL_DataGridView.Columns["data3"].HeaderCell.Value = ExtendClass.GetValue(Config.LanguageMap, "E", "");
-                    this.HAL_DataGridView.Columns["data4"].HeaderCell.Value = ExtendClass.GetValue(Config.LanguageMap, "Azimuth", "");
+                    this.HAL_DataGridView.Columns["LineTypeString"].HeaderCell.Value = Config.LanguageMap.GetValue("Type", "");
+                    this.HAL_DataGridView.Columns["data1"].HeaderCell.Value = Config.LanguageMap.GetValue("StartMile", "");
+                    this.HAL_DataGridView.Columns["data2"].HeaderCell.Value = Config.LanguageMap.GetValue("N", "");
+                    this.HAL_DataGridView.Columns["data3"].HeaderCell.Value = Config.LanguageMap.GetValue("E", "");
+                    this.HAL_DataGridView.Columns["data4"].HeaderCell.Value = Config.LanguageMap.GetValue("Azimuth", "");
                     this.HAL_DataGridView.Columns["Uid"].Visible = false;
                     this.HAL_DataGridView.Columns["LineType"].Visible = false;
                     break; 
@@ -236,7 +236,7 @@ namespace NTS310_330.Road
         {
             if (currentHorDataRow!=null&&halDataTable.Rows.Count>0)
             {
-                if (MessageBox.Show(ExtendClass.GetValue(Config.LanguageMap, "DeleteHint", ""), ExtendClass.GetValue(Config.LanguageMap, "Hint", ""), MessageBoxButtons.OKCancel) == DialogResult.OK)
+                if (MessageBox.Show(Config.LanguageMap.GetValue("DeleteHint", ""), Config.LanguageMap.GetValue("Hint", ""), MessageBoxButtons.OKCancel) == DialogResult.OK)
                 {
                     var lineType = currentHorDataRow["LineType"] as string;
                     // The start row cannot be deleted, because every later element depends on it.
@@ -253,14 +253,14 @@ namespace NTS310_330.Road
                     }
                     else
                     {
-                        MessageBox.Show(ExtendClass.GetValue(Config.LanguageMap, "StartDelHint", ""));
+                        MessageBox.Show(Config.LanguageMap.GetValue("StartDelHint", ""));
                     }
                  
                 }
             }
             else
             {
-                MessageBox.Show(ExtendClass.GetValue(Config.LanguageMap, "ChooseItemHint", ""));
+                MessageBox.Show(Config.LanguageMap.GetValue("ChooseItemHint", ""));
             }
          
         }
@@ -307,7 +307,7 @@ namespace NTS310_330.Road
             }
             else
             {
-                MessageBox.Show(ExtendClass.GetValue(Config.LanguageMap, "ChooseItemHint", ""));
+                MessageBox.Show(Config.LanguageMap.GetValue("ChooseItemHint", ""));
             }
        
         }
@@ -366,7 +366,7 @@ namespace NTS310_330.Road
             switch (aHor.ItemFlag)
             {
                 case HorLineItemEnum.Start:
-                    dr["LineTypeString"] = ExtendClass.GetValue(Config.LanguageMap, "Start", "");
+                    dr["LineTypeString"] = Config.LanguageMap.GetValue("Start", "");
                     dr["data1"] = aHor.StartMileage;
                     dr["data2"] = aHor.StartN;
                     dr["data3"] = aHor.StartE;
@@ -375,7 +375,7 @@ namespace NTS310_330.Road
                     dr["LineType"] = HorLineItemEnum.Start.ToString();
                     break;
                 case HorLineItemEnum.Arc:
-                    dr["LineTypeString"] = ExtendClass.GetValue(Config.LanguageMap, "Arc", "");
+                    dr["LineTypeString"] = Config.LanguageMap.GetValue("Arc", "");
                     dr["data1"] = aHor.ArcRadius;
                     dr["data2"] = aHor.ArcLength;
                     dr["data3"] = "";
@@ -384,7 +384,7 @@ namespace NTS310_330.Road
                     dr["LineType"] = HorLineItemEnum.Arc.ToString();
                     break;
                 case HorLineItemEnum.BeeLine:
-                    dr["LineTypeString"] = ExtendClass.GetValue(Config.LanguageMap, "Line", "");
+                    dr["LineTypeString"] = Config.LanguageMap.GetValue("Line", "");
                     dr["data1"] = aHor.LineLength;
                     dr["data2"] = "";
                     dr["data3"] = "";
@@ -393,7 +393,7 @@ namespace NTS310_330.Road
                     dr["LineType"] = HorLineItemEnum.BeeLine.ToString();
                     break;
                 case HorLineItemEnum.Spiral:
-                    dr["LineTypeString"] = ExtendClass.GetValue(Config.LanguageMap, "Spiral", "");
+                    dr["LineTypeString"] = Config.LanguageMap.GetValue("Spiral", "");
                     dr["data1"] = aHor.SpParam;
                     dr["data2"] = aHor.SpStartRadius;
                     dr["data3"] = aHor.SpEndRadius;
@@ -549,9 +549,9 @@ namespace NTS310_330.Road
 
         private void ModifyDataGridViewFieldName()
         {
-           VclDataGridView.Columns["Mileage"].HeaderCell.Value = ExtendClass.GetValue(Config.LanguageMap, "Mileage", "");
-           VclDataGridView.Columns["Height"].HeaderCell.Value = ExtendClass.GetValue(Config.LanguageMap, "Height", "");
-           VclDataGridView.Columns["Length"].HeaderCell.Value = ExtendClass.GetValue(Config.LanguageMap, "Length", "");
+           VclDataGridView.Columns["Mileage"].HeaderCell.Value = Config.LanguageMap.GetValue("Mileage", "");
+           VclDataGridView.Columns["Height"].HeaderCell.Value = Config.LanguageMap.GetValue("Height", "");
+           VclDataGridView.Columns["Length"].HeaderCell.Value = Config.LanguageMap.GetValue("Length", "");
             VclDataGridView.Columns["Uid"].Visible = false;
             VclDataGridView.Columns["1"].HeaderCell.Value = "    ";
             VclDataGridView.Columns["2"].HeaderCell.Value = "    ";
@@ -571,11 +571,11 @@ namespace NTS310_330.Road
                 isInit = false;
             }
             VclLineFrm frm = new VclLineFrm(isInit);
-            frm.AddVclData += new AddVclDataHandle(VorLineFrm_SendVclData);
+            frm.AddVclData += new AddVclDataHandle(VclLineFrm_AddVclData);
             frm.ShowDialog();
         }
 
-        private void VorLineFrm_SendVclData(VclLineItemDO vorDO)
+        private void VclLineFrm_AddVclData(VclLineItemDO vorDO)
         {
             vorList.Add(vorDO);
             vclDataTable.Rows.Add(Convert2VclDataRow(vorDO,null));
@@ -586,7 +586,7 @@ namespace NTS310_330.Road
         {
             if (currentVclDataRow != null && vclDataTable.Rows.Count > 0)
             {
-                if (MessageBox.Show(ExtendClass.GetValue(Config.LanguageMap, "DeleteHint", ""), ExtendClass.GetValue(Config.LanguageMap, "Hint", ""), MessageBoxButtons.OKCancel) == DialogResult.OK)
+                if (MessageBox.Show(Config.LanguageMap.GetValue("DeleteHint", ""), Config.LanguageMap.GetValue("Hint", ""), MessageBoxButtons.OKCancel) == DialogResult.OK)
                 {
                     string uid = currentVclDataRow["Uid"] as string;
                     // The point is removed from both the list and the table. OKBtn_Click reads the
@@ -598,7 +598,7 @@ namespace NTS310_330.Road
             }
             else
             {
-                MessageBox.Show(ExtendClass.GetValue(Config.LanguageMap, "ChooseItemHint", ""));
+                MessageBox.Show(Config.LanguageMap.GetValue("ChooseItemHint", ""));
             }
         }
 
@@ -637,7 +637,7 @@ namespace NTS310_330.Road
             }
             else
             {
-                MessageBox.Show(ExtendClass.GetValue(Config.LanguageMap, "ChooseItemHint", ""));
+                MessageBox.Show(Config.LanguageMap.GetValue("ChooseItemHint", ""));
             }
         }
 

@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.ComponentModel;
 using System.Data;
 using System.Drawing;
-using System.Threading;
 using System.Windows.Forms;
 using Microsoft.VisualBasic.PowerPacks;
 using PelroVia.Assist;
@@ -84,81 +83,16 @@ namespace NTS310_330.Road.LineFrm
 
         public event AddHalDataSourceHandle AddHalDataEvent
         {
-            add
-            {
-                // Lock-free subscribe. Read the current list, build the combined one, and swap it
-                // in only if no other thread replaced the field meanwhile. Otherwise retry with
-                // the value CompareExchange returned.
-                AddHalDataSourceHandle handle = this.addHalDataHandler;
-                while (true)
-                {
-                    AddHalDataSourceHandle comparand = handle;
-                    AddHalDataSourceHandle location = (AddHalDataSourceHandle) Delegate.Combine(comparand, value);
-                    // CompareExchange returns what the field held before the call. If that equals
-                    // comparand, the swap happened and the loop can stop.
-                    handle = Interlocked.CompareExchange<AddHalDataSourceHandle>(ref this.addHalDataHandler, location, comparand);
-                    if (ReferenceEquals(handle, comparand))
-                    {
-                        break;
-                    }
-                }
-            }
-            remove
-            {
-                // Same retry loop as add, using Delegate.Remove. Removing a handler that isn't
-                // subscribed leaves the list unchanged, and removing the last one leaves the field
-                // null.
-                AddHalDataSourceHandle handle = this.addHalDataHandler;
-                while (true)
-                {
-                    AddHalDataSourceHandle comparand = handle;
-                    AddHalDataSourceHandle source = (AddHalDataSourceHandle) Delegate.Remove(comparand, value);
-                    handle = Interlocked.CompareExchange<AddHalDataSourceHandle>(ref this.addHalDataHandler, source, comparand);
-                    if (ReferenceEquals(handle, comparand))
-                    {
-                        break;
-                    }
-                }
-            }
+            add { addHalDataHandler += value; }
+            remove { addHalDataHandler -= value; }
         }
 
         public event UpdateHalDataHandle UpdateHalDataEvent
         {
-            add
-            {
-                // Same lock-free retry pattern as AddHalDataEvent, for the update handler.
-                UpdateHalDataHandle handle = this.updateHalDataHandler;
-                while (true)
-                {
-                    UpdateHalDataHandle comparand = handle;
-                    UpdateHalDataHandle location = (UpdateHalDataHandle) Delegate.Combine(comparand, value);
-                    handle = Interlocked.CompareExchange<UpdateHalDataHandle>(ref this.updateHalDataHandler, location, comparand);
-                    if (ReferenceEquals(handle, comparand))
-                    {
-                        break;
-                    }
-                }
-            }
-            remove
-            {
-                UpdateHalDataHandle handle = this.updateHalDataHandler;
-                while (true)
-                {
-                    UpdateHalDataHandle comparand = handle;
-                    UpdateHalDataHandle source = (UpdateHalDataHandle) Delegate.Remove(comparand, value);
-                    handle = Interlocked.CompareExchange<UpdateHalDataHandle>(ref this.updateHalDataHandler, source, comparand);
-                    if (ReferenceEquals(handle, comparand))
-                    {
-                        break;
-                    }
-                }
-            }
+            add { updateHalDataHandler += value; }
+            remove { updateHalDataHandler -= value; }
         }
 
-        /// <summary>
-        /// Add mode. With addStartFlagTemp true, only a start point can be entered. With false, a
-        /// straight, arc or spiral can be entered, but not a start point.
-        /// </summary>
         public CurrentHorLineFrm(bool addStartFlagTemp)
         {
             // InitializeComponent must run first, because SetControlsText and SetStartOrOther
