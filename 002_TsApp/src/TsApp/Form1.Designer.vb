@@ -885,9 +885,9 @@ Partial Class Form1
         Txt_dX.Size = New Size(60, 23)
         Txt_dX.TabIndex = 5
         Txt_dX.TabStop = False
-        InitializeComponentPart2()
-        InitializeComponentPart3()
-        InitializeComponentPart4()
+        InitializeSettingsTab()
+        InitializeDeviceTab()
+        InitializeMonitoringTab()
     End Sub
 
     Friend WithEvents TabControl1 As TabControl

@@ -7,7 +7,7 @@ Partial Class Form1
     'コード エディターを使って変更しないでください。
 
     <System.Diagnostics.DebuggerStepThrough()>
-    Private Sub InitializeComponentPart3()
+    Private Sub InitializeDeviceTab()
         Dim resources As ComponentModel.ComponentResourceManager = New ComponentModel.ComponentResourceManager(GetType(Form1))
         PictureBox5.Size = New Size(23, 23)
         PictureBox5.SizeMode = PictureBoxSizeMode.CenterImage

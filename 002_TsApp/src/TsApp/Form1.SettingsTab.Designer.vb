@@ -3,7 +3,7 @@ Partial Class Form1
     Inherits System.Windows.Forms.Form
 
     <System.Diagnostics.DebuggerStepThrough()>
-    Private Sub InitializeComponentPart2()
+    Private Sub InitializeSettingsTab()
         Dim resources As New ComponentModel.ComponentResourceManager(GetType(Form1))
         Txt_dX.Text = "0.000"
         Txt_dX.TextAlign = HorizontalAlignment.Right
