@@ -250,8 +250,8 @@ Partial Public Class Form1
 
         ' Major gridlines use alpha 80 and minor gridlines alpha 50, so they stay fainter than the
         ' labels on any background.
-        Dim myMinorMajorColor = OxyColor.FromAColor(80, ToOxyColor(textColor)) 'Gridline color
-        Dim myMinorMinorColor = OxyColor.FromAColor(50, ToOxyColor(textColor)) 'Gridline color
+        Dim majorGridColor = OxyColor.FromAColor(80, ToOxyColor(textColor)) 'Gridline color
+        Dim minorGridColor = OxyColor.FromAColor(50, ToOxyColor(textColor)) 'Gridline color
 
         ' The axes are rebuilt on every call, so any manual zoom or pan is replaced. The view is
         ' centred on the point ± TrackingScale.Value. Example: scale 50, y=100 gives a bottom axis
@@ -268,9 +268,9 @@ Partial Public Class Form1
             .Minimum = y - TrackingScale.Value,
             .Maximum = y + TrackingScale.Value,
             .MajorGridlineStyle = If(Chk_Memori.Checked, LineStyle.Solid, LineStyle.None), 'Gridline style
-            .MajorGridlineColor = myMinorMajorColor, 'Gridline color
+            .MajorGridlineColor = majorGridColor, 'Gridline color
             .MinorGridlineStyle = If(Chk_HojoMemori.Checked, LineStyle.Solid, LineStyle.None), 'Gridline style
-            .MinorGridlineColor = myMinorMinorColor 'Gridline color
+            .MinorGridlineColor = minorGridColor 'Gridline color
         })
 
         Pv_Main.Model.Axes.Add(New OxyPlot.Axes.LinearAxis() With {
@@ -282,9 +282,9 @@ Partial Public Class Form1
             .Minimum = x - TrackingScale.Value,
             .Maximum = x + TrackingScale.Value,
             .MajorGridlineStyle = If(Chk_Memori.Checked, LineStyle.Solid, LineStyle.None), 'Gridline style
-            .MajorGridlineColor = myMinorMajorColor, 'Gridline color
+            .MajorGridlineColor = majorGridColor, 'Gridline color
             .MinorGridlineStyle = If(Chk_HojoMemori.Checked, LineStyle.Solid, LineStyle.None), 'Gridline style
-            .MinorGridlineColor = myMinorMinorColor 'Gridline color
+            .MinorGridlineColor = minorGridColor 'Gridline color
         })
 
         Pv_Main.Model.InvalidatePlot(True)
@@ -420,8 +420,8 @@ Partial Public Class Form1
         Pvmodel.PlotAreaBorderThickness = New OxyThickness(1) ' Set the boundary line width
         Pvmodel.PlotAreaBorderColor = ToOxyColor(textColor) ' Set the boundary line color
 
-        Dim myMinorMajorColor = OxyColor.FromAColor(80, ToOxyColor(textColor)) 'Gridline color
-        Dim myMinorMinorColor = OxyColor.FromAColor(50, ToOxyColor(textColor)) 'Gridline color
+        Dim majorGridColor = OxyColor.FromAColor(80, ToOxyColor(textColor)) 'Gridline color
+        Dim minorGridColor = OxyColor.FromAColor(50, ToOxyColor(textColor)) 'Gridline color
 
         Dim xAxis = New OxyPlot.Axes.LinearAxis() With {
             .Position = AxisPosition.Left,
@@ -432,9 +432,9 @@ Partial Public Class Form1
             .Minimum = If(Rbt_Nup.Checked, appSettings.DXFXmin, appSettings.DXFLocalXmin),
             .Maximum = If(Rbt_Nup.Checked, appSettings.DXFXmax, appSettings.DXFLocalXmax),
             .MajorGridlineStyle = If(Chk_Memori.Checked, LineStyle.Solid, LineStyle.None), 'Gridline style
-            .MajorGridlineColor = myMinorMajorColor, 'Gridline color
+            .MajorGridlineColor = majorGridColor, 'Gridline color
             .MinorGridlineStyle = If(Chk_HojoMemori.Checked, LineStyle.Solid, LineStyle.None), 'Gridline style
-            .MinorGridlineColor = myMinorMinorColor 'Gridline color
+            .MinorGridlineColor = minorGridColor 'Gridline color
         }
 
         Dim yAxis = New OxyPlot.Axes.LinearAxis() With {
@@ -446,9 +446,9 @@ Partial Public Class Form1
             .Minimum = If(Rbt_Nup.Checked, appSettings.DXFYmin, appSettings.DXFLocalYmin),
             .Maximum = If(Rbt_Nup.Checked, appSettings.DXFYmax, appSettings.DXFLocalYmax),
             .MajorGridlineStyle = If(Chk_Memori.Checked, LineStyle.Solid, LineStyle.None), 'Gridline style
-            .MajorGridlineColor = myMinorMajorColor, 'Gridline color
+            .MajorGridlineColor = majorGridColor, 'Gridline color
             .MinorGridlineStyle = If(Chk_HojoMemori.Checked, LineStyle.Solid, LineStyle.None), 'Gridline style
-            .MinorGridlineColor = myMinorMinorColor 'Gridline color
+            .MinorGridlineColor = minorGridColor 'Gridline color
         }
 
         Pvmodel.Axes.Add(xAxis)
