@@ -93,6 +93,10 @@ namespace NTS310_330.Road.LineFrm
             remove { updateHalDataHandler -= value; }
         }
 
+        /// <summary>
+        /// Add mode. With addStartFlagTemp true, only a start point can be entered. With false, a
+        /// straight, arc or spiral can be entered, but not a start point.
+        /// </summary>
         public CurrentHorLineFrm(bool addStartFlagTemp)
         {
             // InitializeComponent must run first, because SetControlsText and SetStartOrOther
