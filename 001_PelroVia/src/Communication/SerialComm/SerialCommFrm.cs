@@ -249,12 +249,13 @@ namespace PelroVia.Communication.SerialComm
 
             // The mapped code is parsed as a byte, so "2" gives 2. A name not in the list gets
             // the same hint as an empty one.
-            if (!parity_map.ContainsKey(ParityComboBox.Text.Trim()))
+            string parityCode;
+            if (!parity_map.TryGetValue(ParityComboBox.Text.Trim(), out parityCode))
             {
                 MessageBox.Show(Config.LanguageMap.GetValue("ParityNullHint", ""));
                 return;
             }
-            comParam.Parity = byte.Parse(parity_map[ParityComboBox.Text.Trim()]);
+            comParam.Parity = byte.Parse(parityCode);
 
             comParam.Databit = byte.Parse(DataBit_cb.Text.Trim());
             comParam.Stopbit = byte.Parse(StopBit_cb.Text.Trim());
