@@ -42,7 +42,7 @@ Namespace netDxf
                 Dim sat = If(index Mod 2 = 0, 1.0, 0.5)
                 Dim rgb(2) As Double
                 For k = 0 To 2
-                    Dim h = (hue / 60 + {0, 4, 2}(k)) Mod 6
+                    Dim h = (hue / 60 + {5, 3, 1}(k)) Mod 6
                     rgb(k) = value * (1 - sat * Math.Max(0, Math.Min(1, Math.Min(h, 4 - h))))
                 Next
                 c.R = CByte(rgb(0) * 255) : c.G = CByte(rgb(1) * 255) : c.B = CByte(rgb(2) * 255)
