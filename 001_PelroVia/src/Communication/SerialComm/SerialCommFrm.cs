@@ -202,9 +202,9 @@ namespace PelroVia.Communication.SerialComm
         }
 
         /// <summary>
-        /// Checks the fields in order and stops at the first empty one, showing its hint and
-        /// keeping the dialog open. A baud rate that is no number, or a parity text that is not
-        /// one of the parity_map names, is refused the same way.
+        /// Checks the fields in order and stops at the first empty or unusable one, showing its
+        /// hint and keeping the dialog open: the baud rate must parse as a number, and the parity
+        /// text must be one of the parity_map names.
         /// </summary>
         private void OK_Btn_Click(object sender, EventArgs e)
         {
@@ -215,7 +215,8 @@ namespace PelroVia.Communication.SerialComm
                 return;
             }
 
-            if (StringUtil.IsStringEmpty(BaudratesComboBox.Text))
+            int baudrate;
+            if (!Int32.TryParse(BaudratesComboBox.Text.Trim(), out baudrate))
             {
                 MessageBox.Show(Config.LanguageMap.GetValue("BaudrateNullHint", ""));
                 return;
@@ -227,7 +228,9 @@ namespace PelroVia.Communication.SerialComm
                 return;
             }
 
-            if (StringUtil.IsStringEmpty(ParityComboBox.Text))
+            // A parity name not in the list gets the same hint as an empty one.
+            string parityCode;
+            if (!parity_map.TryGetValue(ParityComboBox.Text.Trim(), out parityCode))
             {
                 MessageBox.Show(Config.LanguageMap.GetValue("ParityNullHint", ""));
                 return;
@@ -239,22 +242,9 @@ namespace PelroVia.Communication.SerialComm
             }
 
             comParam.PortName = COMPort_cb.Text.Trim();
-            int baudrate;
-            if (!Int32.TryParse(BaudratesComboBox.Text.Trim(), out baudrate))
-            {
-                MessageBox.Show(Config.LanguageMap.GetValue("BaudrateNullHint", ""));
-                return;
-            }
             comParam.Baudrates = baudrate;
 
-            // The mapped code is parsed as a byte, so "2" gives 2. A name not in the list gets
-            // the same hint as an empty one.
-            string parityCode;
-            if (!parity_map.TryGetValue(ParityComboBox.Text.Trim(), out parityCode))
-            {
-                MessageBox.Show(Config.LanguageMap.GetValue("ParityNullHint", ""));
-                return;
-            }
+            // The mapped code is parsed as a byte, so "2" gives 2.
             comParam.Parity = byte.Parse(parityCode);
 
             comParam.Databit = byte.Parse(DataBit_cb.Text.Trim());
